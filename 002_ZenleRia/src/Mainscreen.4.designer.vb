@@ -1,0 +1,62 @@
+Partial Class Mainscreen
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents pptPenMode As System.Windows.Forms.CheckBox
+    Friend WithEvents ViewBrowser_btn As System.Windows.Forms.Button
+    Friend WithEvents BrowseFolder_btn As System.Windows.Forms.Button
+    Friend WithEvents GTrackBar1 As gTrackBar.gTrackBar
+    Friend WithEvents ShowAudioMixer_btn As System.Windows.Forms.Button
+    Friend WithEvents ExternalAutoCapture_slider As gTrackBar.gTrackBar
+    Friend WithEvents CopyWebcastToUSB As System.Windows.Forms.Button
+    Public WithEvents CopytoUsbDriveListBox As Microsoft.VisualBasic.Compatibility.VB6.DriveListBox
+    Friend WithEvents RefreshExternalDrive As System.Windows.Forms.Button
+    Friend WithEvents OnBreak_btn As System.Windows.Forms.Button
+    Public WithEvents ViewLog_btn As System.Windows.Forms.Button
+    Friend WithEvents SendURL_btn As System.Windows.Forms.Button
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents Send_As_Start_slide_btn As System.Windows.Forms.Button
+    Friend WithEvents Resuming_From_Break_btn As System.Windows.Forms.Button
+    Friend WithEvents EventStartingShortly_btn As System.Windows.Forms.Button
+    Friend WithEvents CaptionerContextMenu_cm As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CaptureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerifySlideTimer As System.Windows.Forms.Timer
+    Friend WithEvents SlideVerificationIndicator As System.Windows.Forms.PictureBox
+    Friend WithEvents cboVideoSource1 As System.Windows.Forms.ComboBox
+    Friend WithEvents VolumeLevelTimer As System.Windows.Forms.Timer
+    Public WithEvents StatusCodeRight_label As System.Windows.Forms.Label
+    Public WithEvents RunCodeStatusRight_label As System.Windows.Forms.Label
+    Public WithEvents TransportIdentifierRight_label As System.Windows.Forms.Label
+    Friend WithEvents VideoDesktopOverlay_picbox As System.Windows.Forms.PictureBox
+    Friend WithEvents VideoDesktopShim_panel As System.Windows.Forms.Panel
+    Friend WithEvents HeartbeatTimer As System.Windows.Forms.Timer
+    Public WithEvents StopStreaming As System.Windows.Forms.Button
+    Friend WithEvents ErrorTimer As System.Windows.Forms.Timer
+    Public WithEvents WaveExControl2 As TAPIEx.WaveExNet.WaveExControl
+    Friend WithEvents Player As AxWMPLib.AxWindowsMediaPlayer
+    Public WithEvents ExternalCaptureDeviceList As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Public WithEvents ExcapSource_label As System.Windows.Forms.Label
+    Public WithEvents Zoom_100 As System.Windows.Forms.Button
+    Public WithEvents Image_Zoomin_button As System.Windows.Forms.Button
+    Public WithEvents HelpDisplay_btn As System.Windows.Forms.Button
+    Friend WithEvents GrabThumbnail_btn As System.Windows.Forms.Button
+    Friend WithEvents Whiteboard_btn As System.Windows.Forms.Button
+    Friend WithEvents WhiteboardTab As System.Windows.Forms.TabPage
+    Public WithEvents whiteboard_capture_button As System.Windows.Forms.Button
+    Friend WithEvents whiteboard_open_btn As System.Windows.Forms.Button
+    Friend WithEvents Whiteboard_draw_btn As System.Windows.Forms.Button
+    Friend WithEvents Whiteboard_text_btn As System.Windows.Forms.Button
+    Friend WithEvents whiteboard_erase_btn As System.Windows.Forms.Button
+    Friend WithEvents whiteboard_saveas_btn As System.Windows.Forms.Button
+    Friend WithEvents WhiteBoard_FontSelector_btn As System.Windows.Forms.Button
+    Friend WithEvents Whiteboard_colorpicker_btn As System.Windows.Forms.Button
+    Friend WithEvents Whiteboard_ColorDialog As System.Windows.Forms.ColorDialog
+    Friend WithEvents Whiteboard_FontDialog As System.Windows.Forms.FontDialog
+    Friend WithEvents whiteboard_paste As System.Windows.Forms.Button
+    Friend WithEvents whiteboard_colorbox As System.Windows.Forms.PictureBox
+    Friend WithEvents Whitebord_new As System.Windows.Forms.Button
+    Friend WithEvents ImageCopy_btn As System.Windows.Forms.Button
+
+End Class
