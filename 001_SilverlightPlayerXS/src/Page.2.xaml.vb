@@ -185,7 +185,7 @@ Partial Public Class Page
 
         End Try
     End Sub
-    Private Sub pause_btn_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
+    Private Sub pause_btn_Click(ByVal sender As Object, ByVal e As System.Windows.Input.MouseButtonEventArgs)
 
         Try
 
@@ -229,7 +229,7 @@ Partial Public Class Page
 
 
     End Sub
-    Private Sub play_btn_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
+    Private Sub play_btn_Click(ByVal sender As Object, ByVal e As System.Windows.Input.MouseButtonEventArgs)
 
         Try
 
@@ -299,6 +299,7 @@ Partial Public Class Page
 
             myDispatcherTimerSlider.Stop()
             IschangingPosition = 1
+            TriggerPositionValueAdjust = 1
             JumpStartPlayBack = 0
             isPaused = 0
             pause_btn.Opacity = 1
@@ -404,5 +405,67 @@ Partial Public Class Page
         End Try
 
 
+    End Sub
+
+    Private Sub mediaplayer_MediaOpened(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
+        Try
+            ' Only now are CanSeek, the video size and the markers known.
+            If mediaplayer.CanSeek = True Then
+                Posadjust.IsEnabled = True
+            End If
+            videoloader.Visibility = System.Windows.Visibility.Collapsed
+
+            ' ScreenSizer sizes the video by this height-to-width ratio; 4:3 when there is no picture.
+            If mediaplayer.NaturalVideoWidth > 0 Then
+                videoratio = mediaplayer.NaturalVideoHeight / mediaplayer.NaturalVideoWidth
+            Else
+                videoratio = 0.75
+            End If
+            If UCase(profileformat) = "AUDIO" Or (profileformat = "" And mediaplayer.NaturalVideoWidth = 0) Then
+                isaudioonly = 1
+                audioonly.Visibility = System.Windows.Visibility.Visible
+            End If
+
+            ' The layout follows the studio's profile format once, at the first opening.
+            If varhassizedup = 0 Then
+                varhassizedup = 1
+                Select Case UCase(profileformat)
+                    Case "VDESKTOP"
+                        DisplayMode = "videodesktop"
+                        DisplayState = "vdesktop"
+                        IsVideoDesktop = 1
+                    Case "ADESKTOP"
+                        DisplayMode = "audiodesktop"
+                        DisplayState = "adesktop"
+                        IsAudioDesktop = 1
+                    Case Else
+                        DisplayMode = "videoandslides"
+                        DisplayState = "default"
+                End Select
+                If IsFullScreen = 0 Then
+                    ResetScreenElements()
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Puts the media back at Rewindvar and leaves it paused, with the timers stopped as pause does,
+    ''' so TimerTick does not start it again; play_btn starts it.
+    ''' </summary>
+    Public Sub RewindMediaPlayer()
+        Try
+            mediaplayer.Stop()
+            mediaplayer.Position = Rewindvar
+            Posadjust.Value = 0
+            isPaused = 1
+            pause_btn.Opacity = 0.5
+            myDispatcherTimer.Stop()
+            myDispatcherTimerSlider.Stop()
+        Catch ex As Exception
+
+        End Try
     End Sub
 End Class

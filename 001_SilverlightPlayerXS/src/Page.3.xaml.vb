@@ -438,6 +438,37 @@ Partial Public Class Page
 
     End Sub
 
+    Private Sub MyDispatcherTimer_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        TimerTick()
+    End Sub
+
+    ''' <summary>
+    ''' After a press on the position slider, the fraction it holds (0 to 1, see TimerTick) is
+    ''' turned into a media position, again on each tick while the user moves it, and playback goes
+    ''' on from there. Once the pointer has left the slider, TimerTick moves it again.
+    ''' </summary>
+    Private Sub MyDispatcherTimerSlider_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            If TriggerPositionValueAdjust = 1 And Posadjust.Value <> temp Then
+                temp = Posadjust.Value
+                NewMediaPlayerPosition = TimeSpan.FromMilliseconds(Posadjust.Value * mediaplayer.NaturalDuration.TimeSpan.TotalMilliseconds)
+                mediaplayer.Position = NewMediaPlayerPosition
+                mediaplayer.Play()
+                myDispatcherTimer.Start()
+            End If
+            If IschangingPosition = 0 Then
+                TriggerPositionValueAdjust = 0
+                temp = -1
+            End If
+        Catch ex As Exception
+        End Try
+
+        Try
+            PositionIndicator.Text = mediaplayer.Position.Hours.ToString("00") & ":" & mediaplayer.Position.Minutes.ToString("00") & ":" & mediaplayer.Position.Seconds.ToString("00")
+        Catch ex As Exception
+        End Try
+    End Sub
+
 
     Private Sub Posadjust_LayoutUpdated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Posadjust.LayoutUpdated
     End Sub
@@ -498,6 +529,10 @@ Partial Public Class Page
 
     End Sub
 
+    Private Sub ShowLoader(ByVal sender As Object, ByVal e As EventArgs)
+        ShowLoadingLogoRoutine()
+    End Sub
+
     Sub WebcastHasStoppedRoutine()
         Try
             ' Only watch live webcasts.
@@ -542,6 +577,10 @@ Partial Public Class Page
 
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub WebcastHasBeenStopped(ByVal sender As Object, ByVal e As EventArgs)
+        WebcastHasStoppedRoutine()
     End Sub
 
     Private Sub mediaplayer_CurrentStateChanged(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
@@ -619,6 +658,10 @@ Partial Public Class Page
 
     End Sub
 
+    Private Sub WebcastCheck(ByVal sender As Object, ByVal e As EventArgs)
+        WebcastStatusTimer()
+    End Sub
+
     Private Sub CheckBox_Checked(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs)
         Try
             DisplayCaptions = 1
@@ -631,7 +674,7 @@ Partial Public Class Page
 
     End Sub
 
-    Private Sub caption_btn_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
+    Private Sub caption_btn_Click(ByVal sender As Object, ByVal e As System.Windows.Input.MouseButtonEventArgs)
         Try
             If usewebcaptionsurl = 1 Then
                 ' With web captions on, this opens the caption page each time the button is

@@ -14,7 +14,7 @@ Imports System.Windows.Media.Animation
 Partial Public Class Page
     Inherits UserControl
 
-    Private Sub fullscreen_btn_Click(sender As System.Object, e As System.Windows.RoutedEventArgs)
+    Private Sub fullscreen_btn_Click(sender As System.Object, e As System.Windows.Input.MouseButtonEventArgs)
         'FULLSCREEN BEGIN
         Try
             ' This has its own Try so a failure here cannot stop the full-screen toggle below.

@@ -83,15 +83,15 @@ Partial Public Class Page
     Public a() As String
     Public CaptionColor As String
     Public startingmarker As Integer
-    Public myDispatcherTimer As DispatcherTimer
+    Public myDispatcherTimer As New DispatcherTimer
     Public myScreenSizerTimer As DispatcherTimer
-    Public WebcastStatus As DispatcherTimer
-    Public myDispatcherTimerSlider As DispatcherTimer
-    Public WebcastHasStopped As DispatcherTimer
-    Public ShowLoadingLogo As DispatcherTimer
+    Public WebcastStatus As New DispatcherTimer
+    Public myDispatcherTimerSlider As New DispatcherTimer
+    Public WebcastHasStopped As New DispatcherTimer
+    Public ShowLoadingLogo As New DispatcherTimer
     Public xmlData As String
     Public output As StringBuilder
-    Public settings As XmlReaderSettings
+    Public settings As New XmlReaderSettings
     Public reader As XmlReader
     Public tempxml As String
     Public xmlClient As WebClient
@@ -135,7 +135,7 @@ Partial Public Class Page
     Public thumbnail_link As Uri
     Public thumbnailsplitarray() As String
     Public directthumbnailsplitarray() As String
-    Public livethumbnailarray() As String
+    Public livethumbnailarray(999) As String
     Public livethumbnailcounter As Integer
     Public thumbnailscrollratio As Integer
     Public thumbnailfoldercheck As String
@@ -156,7 +156,7 @@ Partial Public Class Page
     Public subfolder As String
     Public folder As String
     Public rotateangle As Integer
-    Public rotateang As Object
+    Public rotateang As Object = New RotateTransform()
     Public ititle As String
     Public idate As String
     Public iPresenter As String
@@ -288,7 +288,7 @@ Partial Public Class Page
         End Try
 
         'this is the code to load the url that is in the caption to the next window.
-        If (e.Marker.Text.Contains("http://") Or e.Marker.Text.Contains("https://")) And (e.Marker.Type.ToString <> "CAPTION" Or e.Marker.Type.ToString <> "caption") Then
+        If (e.Marker.Text.Contains("http://") Or e.Marker.Text.Contains("https://")) And (e.Marker.Type.ToString <> "CAPTION" And e.Marker.Type.ToString <> "caption") Then
             ' There is no Exit Sub after opening the window. A marker whose text holds a URL still
             ' goes on to the slide or caption checks below.
             Try

@@ -288,6 +288,27 @@ Partial Public Class Page
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Moves playback to the slide marker of the given slide: the marker whose text holds
+    ''' slidename or, when slidename is "", whose number before ".htm" equals slidenumber, e.g. 12
+    ''' in "slides/=lectures=Intro-Bio-D-T=12.htm". With no such marker the position is kept.
+    ''' </summary>
+    Public Sub jumptoslide(ByVal slidename As String, ByVal slidenumber As Integer)
+        Try
+            For Each slidemarker As TimelineMarker In mediaplayer.Markers
+                If slidemarker.Text.Contains("slides") Then
+                    If (slidename <> "" And slidemarker.Text.Contains(slidename)) Or (slidename = "" And Val(System.Text.RegularExpressions.Regex.Match(slidemarker.Text, "(\d+)\.htm").Groups(1).Value) = slidenumber) Then
+                        SlidePosition = slidemarker.Time
+                        mediaplayer.Position = SlidePosition
+                        Exit For
+                    End If
+                End If
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
 
     ''' <summary>
     ''' Hides interface buttons and page links for the given State. Each value from 2 to 9 is

@@ -22,7 +22,7 @@ Public Class AddMarker_Form
         Dim lReturn As Integer
 
         'ALWAYS DISPLAY ON TOP OF OTHER WINDOWS
-        lReturn = SetWindowPos(Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+        TopMost = True
         Me.CenterToParent()
     End Sub
 

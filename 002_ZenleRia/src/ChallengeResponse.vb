@@ -283,10 +283,10 @@ Module ChallengeResponse
             ErrorHandler("RST02")
         End Try
         Try
-            If (My.Settings.sResponseString.ToString = CorrectResponseStringLight) Then
+            If CorrectResponseStringLight <> "" AndAlso (My.Settings.sResponseString.ToString = CorrectResponseStringLight) Then
                 sIsRegistered = 1
             End If
-            If (My.Settings.sResponseString.ToString = CorrectResponseStringPro) Then
+            If CorrectResponseStringPro <> "" AndAlso (My.Settings.sResponseString.ToString = CorrectResponseStringPro) Then
                 sIsRegistered = 2
             End If
         Catch e10 As Exception
@@ -327,11 +327,11 @@ Module ChallengeResponse
         End Try
 
         Try
-            If (XMLStoredRegistrationCode = CorrectResponseStringLight) Then
+            If CorrectResponseStringLight <> "" AndAlso (XMLStoredRegistrationCode = CorrectResponseStringLight) Then
                 sIsRegistered = 1
                 StudioorProRegistrationCode = CorrectResponseStringLight
             End If
-            If (XMLStoredRegistrationCode = CorrectResponseStringPro) Then
+            If CorrectResponseStringPro <> "" AndAlso (XMLStoredRegistrationCode = CorrectResponseStringPro) Then
                 sIsRegistered = 2
                 StudioorProRegistrationCode = CorrectResponseStringPro
             End If

@@ -16,9 +16,6 @@ Friend Class CustomMessage
 
     Private Sub CustomMessage_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         TopMost = True
-        ' HWND_TOPMOST with NOMOVE and NOSIZE raises the z-order only. The zero position and size
-        ' arguments are ignored.
-        Call SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
         CenterToParent()
         Try
             WindowState = FormWindowState.Normal
@@ -46,7 +43,7 @@ Friend Class CustomMessage
 
         ' Topmost is reapplied on each 1000 ms tick, so the box stays above windows that later
         ' make themselves topmost.
-        Call SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+        TopMost = True
     End Sub
 
     Private Sub MessageOK_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MessageOK.Click

@@ -16,9 +16,6 @@ Partial Friend Class CustomMessageYesNo
 
     Private Sub CustomMessageYesNo_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         TopMost = True
-        ' NOMOVE Or NOSIZE gives flags 3, so the zero position and size are ignored and only the
-        ' z-order changes.
-        SetWindowPos(Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
         Me.CenterToParent()
         Try
             Me.WindowState = FormWindowState.Normal
@@ -52,7 +49,7 @@ Partial Friend Class CustomMessageYesNo
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
         ' Runs every 1000 ms, as set on Timer1, so a window that takes the top of the z-order
         ' covers this dialog for at most about a second.
-        SetWindowPos(Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+        TopMost = True
     End Sub
 
 	Private Sub Message_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Message.Click

@@ -25,10 +25,6 @@ Public Class EndofStreamNotification
         Catch ex As Exception
 
         End Try
-        ' SWP_NOMOVE Or SWP_NOSIZE gives 3, so the zero position and size are ignored and only the
-        ' z-order changes.
-        SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
-        ' SetWindowPos above keeps the current position, so this centering is not undone by it.
         Me.CenterToParent()
 
         Try
@@ -97,7 +93,7 @@ Public Class EndofStreamNotification
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' The designer leaves Timer1 disabled. Once it is enabled, this puts the dialog back at
         ' the top every 1000 ms, without moving or resizing it.
-        Call SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+        Me.TopMost = True
     End Sub
 
     Private Sub Picture1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Picture1.Click

@@ -353,10 +353,10 @@ Partial Public Class Mainscreen
             Try
 
 
-                wavelevel.sFileName = wavelevel.SubFolderPath & "\slides\" & wavelevel.SlidesPostfix & wavelevel.Slides & ".jpg"
-                wavelevel.sFileNameBitmap = wavelevel.SubFolderPath & "\slides\" & wavelevel.SlidesPostfix & wavelevel.Slides & ".png"
+                wavelevel.sFileName = (wavelevel.SubFolderPath & "\slides\" & wavelevel.SlidesPostfix & wavelevel.Slides & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar)
+                wavelevel.sFileNameBitmap = (wavelevel.SubFolderPath & "\slides\" & wavelevel.SlidesPostfix & wavelevel.Slides & ".png").Replace("\"c, IO.Path.DirectorySeparatorChar)
 
-                wavelevel.ThumbFileName = wavelevel.SubFolderPath & "\slides\" & wavelevel.SlidesPostfix & "thumb_" & wavelevel.Slides & ".jpg"
+                wavelevel.ThumbFileName = (wavelevel.SubFolderPath & "\slides\" & wavelevel.SlidesPostfix & "thumb_" & wavelevel.Slides & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar)
 
 
             Catch ex As Exception

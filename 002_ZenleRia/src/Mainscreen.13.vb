@@ -99,7 +99,7 @@ StartOver:
         Catch ex As Exception
         End Try
         Try
-            SInputVolumeLevel = GTrackBar1.Value
+            SInputVolumeLevel = GTrackBar1.Value / 100
         Catch ex As Exception
             ' If the trackbar cannot be read, the volume falls back to 65535.
             SInputVolumeLevel = 65535

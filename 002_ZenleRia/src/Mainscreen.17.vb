@@ -30,7 +30,7 @@ Partial Public Class Mainscreen
             Try
                 ' Bitmap.FromFile keeps the file open for as long as the image exists, so
                 ' technicaldifficulties.bmp stays locked while it is shown.
-                BrowsePic.Image = Bitmap.FromFile(BrowsePicLocation)
+                BrowsePic.Image = System.Drawing.Bitmap.FromFile(BrowsePicLocation)
 
                 ' The send button is enabled only when the image loaded, and disabled otherwise,
                 ' so an unreadable slide cannot be sent.

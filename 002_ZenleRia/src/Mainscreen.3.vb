@@ -106,9 +106,9 @@ Partial Public Class Mainscreen
                     ' file names, so both become dashes.
                     tempdate3 = Replace(tempdate2, ":", "-")
                     tempdate3 = Replace(tempdate3, "/", "-")
-                    LogFileLocation = ZenleRiaSettingsPath & "logs\" & tempdate3 & ".txt"
+                    LogFileLocation = ZenleRiaSettingsPath & "errorlogs\" & tempdate3 & ".txt"
                     ' False overwrites any file at this path, so two exits in the same second
-                    ' share one file. The logs folder must already exist; any failure here is
+                    ' share one file. The errorlogs folder is made at start; any failure here is
                     ' swallowed and the log is lost.
                     Dim writer As New StreamWriter(LogFileLocation, False)
                     ' i is a Short field shared with other loops, so ErrorLogIncrementer must stay

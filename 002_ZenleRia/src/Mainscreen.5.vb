@@ -186,8 +186,8 @@ Partial Public Class Mainscreen
 
         '-----------------------------------------------------------------------------------------------------
         Try
-            Profiles_saveDialog.InitialDirectory = AppPathy & "profiles"
-            ProfileOpenDialog.InitialDirectory = AppPathy & "profiles"
+            Profiles_saveDialog.InitialDirectory = GetPathRoot(My.Application.Info.DirectoryPath) & "ZenleriaStudioSettings\profiles"
+            ProfileOpenDialog.InitialDirectory = GetPathRoot(My.Application.Info.DirectoryPath) & "ZenleriaStudioSettings\profiles"
         Catch ex As Exception
             ErrorHandler("LOD20")
         End Try

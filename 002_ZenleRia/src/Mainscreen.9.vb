@@ -1305,6 +1305,14 @@ Partial Public Class Mainscreen
                     PrintLine(3, "" & 1 & "")
                     PrintLine(3, "</captions>")
 
+                    PrintLine(3, "<usewebcaptions>")
+                    PrintLine(3, "" & settingsmanagement.SUseWebCaptionURLinPlayers & "")
+                    PrintLine(3, "</usewebcaptions>")
+
+                    PrintLine(3, "<webcaptionurl>")
+                    PrintLine(3, "" & settingsmanagement.SWebCaptionURL & "")
+                    PrintLine(3, "</webcaptionurl>")
+
                     PrintLine(3, "<SAutoCaptionOn>")
                     PrintLine(3, "" & settingsmanagement.SAutoCaptionOn & "")
                     PrintLine(3, "</SAutoCaptionOn>")

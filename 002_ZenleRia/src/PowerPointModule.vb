@@ -12,6 +12,7 @@ Module PowerPointModule
     Public oPPTApp As Microsoft.Office.Interop.PowerPoint.Application = Nothing  'PowerPoint.Application object
     Public oPPTPres As Microsoft.Office.Interop.PowerPoint.Presentation = Nothing  'PowerPoint.Presentation object
     Public hWndChild As IntPtr
+    Public screenClassWindow As Form
     Const SRCCOPY = &HCC0020
 
     Private Declare Ansi Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As Integer) As Integer
@@ -214,13 +215,13 @@ Module PowerPointModule
 
             Try
                 Dim s As String = "screenClass"
-                ' The window name is passed as 0, so FindWindow matches the first top-level window
-                ' of this class whatever its title. Reparenting that window into frmSS shows the
-                ' slide show inside the main window.
-                screenClasshWnd = FindWindow(s, 0)
-                SetParent(screenClasshWnd, mainscreen.frmSS.Handle.ToInt32)
-                s = "screenClass"
-                SetWindowText(FindWindow(s, 0), APP_NAME)
+                ' The first top-level window of this class is taken whatever its title. Making it a
+                ' child of frmSS shows the slide show inside the main window.
+                screenClassWindow = System.Windows.Forms.Application.OpenForms.Cast(Of Form).First(Function(f) f.TopLevel And f.GetType().Name = s)
+                screenClassWindow.TopLevel = False
+                screenClassWindow.Parent = mainscreen.frmSS
+                screenClassWindow.Show()
+                screenClassWindow.Text = APP_NAME
             Catch ex As Exception
 
             End Try
@@ -474,12 +475,9 @@ Module PowerPointModule
                 me_gr = Graphics.FromImage(bm)
                 bm_hdc = me_gr.GetHdc
 
-                ' GetWindowDC covers the whole window, including the non-client area, so the copy
-                ' starts at the window's top-left corner.
-                me_hdc = GetWindowDC(mainscreen.frmSS.Handle)
-
-                BitBlt(bm_hdc, 0, 0, mainscreen.frmSS.Width, _
-                       mainscreen.frmSS.Height, me_hdc, 0, 0, SRCCOPY)
+                ' The slide show window fills frmSS from its top-left corner; it is drawn into the
+                ' bitmap.
+                screenClassWindow.DrawToBitmap(bm, New Rectangle(0, 0, bm.Width, bm.Height))
 
                 ' The HDC must be released before the bitmap is saved, because the Graphics stays
                 ' locked while the device context is held.
@@ -495,7 +493,7 @@ Module PowerPointModule
                 If i >= 100 Then
                     TruncatedPowerPointLocation = "0"
                 End If
-                bm.Save(ExportPPTFilesLocation & "\" & TruncatedPowerPointLocation & i & ".png", ImageFormat.Png)
+                bm.Save(IO.Path.Combine(ExportPPTFilesLocation, TruncatedPowerPointLocation & i & ".png"), ImageFormat.Png)
 
                 mainscreen.Update()
                 ' The capture comes before the advance. Each loop step saves what is on screen,

@@ -82,7 +82,7 @@ Public Class Registration
         Try
             Dim x, y, z As String
 
-            If ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text <> CorrectResponseStringLight And ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text <> CorrectResponseStringPro Then
+            If ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text = "" Or (ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text <> CorrectResponseStringLight And ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text <> CorrectResponseStringPro) Then
                 FormResponse = -9999
                 x = "Registration"
                 y = ""
@@ -96,7 +96,7 @@ Public Class Registration
 
             End If
 
-            If ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text = CorrectResponseStringLight Then
+            If CorrectResponseStringLight <> "" AndAlso ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text = CorrectResponseStringLight Then
                 FormResponse = -9999
                 z = "Registration"
                 y = ""
@@ -115,7 +115,7 @@ Public Class Registration
 
                 RegisterIt(CorrectResponseStringLight)
             End If
-            If ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text = CorrectResponseStringPro Then
+            If CorrectResponseStringPro <> "" AndAlso ReponseCode1_tbox.Text & ReponseCode2_tbox.Text & ReponseCode3_tbox.Text & ReponseCode4_tbox.Text = CorrectResponseStringPro Then
                 FormResponse = -9999
                 z = "Registration"
                 y = ""
@@ -171,7 +171,7 @@ Public Class Registration
     'Authorization Form
     Private Sub Generator_SubmitAuthorizationCode_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Generator_SubmitAuthorizationCode_btn.Click
         Try
-            If Generator_AthorizationCodeBox_tbox.Text = AuthorizationCode Then
+            If AuthorizationCode <> "" AndAlso Generator_AthorizationCodeBox_tbox.Text = AuthorizationCode Then
                 Try
                     LoadResponse()
                 Catch ex As Exception

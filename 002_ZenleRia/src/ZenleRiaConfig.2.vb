@@ -591,7 +591,7 @@ Partial Class ZenleRiaConfig
                     SGenerateMP3 = 0
                 End If
             Catch ex As Exception
-                SAutoActivateExternalSource = 0
+                SGenerateMP3 = 0
                 ErrorHandler("SCFC65")
             End Try
 

@@ -156,7 +156,7 @@ Partial Friend Class ZenleRiaConfig
                     ErrorHandler("SAVC3")
                 End Try
                 Try
-                    SEmailLink = Mainscreen.EmailAddress_tbox.Text
+                    SPresenterEmail = Mainscreen.EmailAddress_tbox.Text
                 Catch ex As Exception
                     ErrorHandler("SAVC4")
                 End Try

@@ -471,11 +471,11 @@ Partial Module expressionencoder
 		End Set
 	End Property
 	
-	Public Property Password() As Security.SecureString
+	Public Property Password() As System.Security.SecureString
 		Get
 			Return expressionencoder._Password
 		End Get
-		Friend Set(ByVal value As Security.SecureString)
+		Friend Set(ByVal value As System.Security.SecureString)
 			expressionencoder._Password = expressionencoder.SWMSSecurePassword
 		End Set
 	End Property

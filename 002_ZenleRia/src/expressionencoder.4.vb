@@ -4,8 +4,6 @@ Imports Microsoft.Expression.Encoder.Devices
 Imports System.Runtime.InteropServices
 
 Partial Module expressionencoder
-    Public Property encoderjob As LiveJob
-    Public Property encoderdesktopjob As LiveJob
 
     ''' <summary>
     ''' Each step sits in its own Try, so a failing step logs its code or is silently skipped, and

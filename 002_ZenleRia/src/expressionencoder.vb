@@ -116,7 +116,7 @@ Partial Module expressionencoder 'Module code for expression encoder including t
 
     Public PodcastOutputFileName_file As IO.StreamWriter
     Public PodcastOutputFileName_file_pod As IO.StreamWriter
-    Public ExpressionMarkerTimeArray() As TimeSpan
+    Public ExpressionMarkerTimeArray(32767) As TimeSpan
     Public SilverlightMarkerCounter As Integer
 
     Public scriptinstance As ScriptCommand

@@ -579,11 +579,10 @@ Module ftpmodule
 
 
         Try
-            ' Windows paths ignore case, so this path and the CustomUploadDirectory path in the
-            ' loop name the same folder. GetFiles lists only the top level, so subfolders are not
+            ' GetFiles lists only the top level, so subfolders are not
             ' sent. A missing folder throws, the Catch swallows it, and the routine goes on to the
             ' close. An empty folder queues nothing.
-            Dim di As New IO.DirectoryInfo(AppPathy & "\customuploaddirectory\")
+            Dim di As New IO.DirectoryInfo(AppPathy & "\CustomUploadDirectory\")
 
             Dim aryFi As IO.FileInfo() = di.GetFiles("*.*")
             Dim fi As IO.FileInfo
@@ -690,7 +689,7 @@ Module ftpmodule
             Catch ex As Exception
             End Try
             Try
-                UploadBitmapStream.BeginChangeWorkingDirectory(Mainscreen.UserName_tbox.Text, New AsyncCallback(AddressOf OnChangeWorkingDirectory), UploadBitmapStream)
+                If SFTPUseSubDirectory = 1 Then UploadBitmapStream.BeginChangeWorkingDirectory(Mainscreen.UserName_tbox.Text, New AsyncCallback(AddressOf OnChangeWorkingDirectory), UploadBitmapStream)
             Catch ex As Exception
             End Try
             Try
@@ -1013,7 +1012,7 @@ ByVal e As FTPConnectionEventArgs) Handles UploadBitmapStream.Closed
 
         End Try
         Try
-            PreparePendingRedirector.BeginChangeWorkingDirectory(Mainscreen.UserName_tbox.Text, New AsyncCallback(AddressOf OnChangeWorkingDirectory), PreparePendingRedirector)
+            If SFTPUseSubDirectory = 1 Then PreparePendingRedirector.BeginChangeWorkingDirectory(Mainscreen.UserName_tbox.Text, New AsyncCallback(AddressOf OnChangeWorkingDirectory), PreparePendingRedirector)
         Catch ex As Exception
         End Try
         Try
@@ -1106,7 +1105,7 @@ ByVal e As FTPConnectionEventArgs) Handles UploadBitmapStream.Closed
             ErrorHandler("FTRF3")
         End Try
         Try
-            RemoveFTPFolderonServer.BeginChangeWorkingDirectory(Mainscreen.UserName_tbox.Text, New AsyncCallback(AddressOf OnChangeWorkingDirectory), RemoveFTPFolderonServer)
+            If SFTPUseSubDirectory = 1 Then RemoveFTPFolderonServer.BeginChangeWorkingDirectory(Mainscreen.UserName_tbox.Text, New AsyncCallback(AddressOf OnChangeWorkingDirectory), RemoveFTPFolderonServer)
 
         Catch ex As Exception
             ErrorHandler("FTRF4")
@@ -1310,7 +1309,7 @@ ByVal e As FTPConnectionEventArgs) Handles PreparePendingRedirector.Closed
             PreWebcastPrepare.BeginDeleteFile("chatlog.txt", New AsyncCallback(AddressOf OnDeleteFile), PreWebcastPrepare)
             PreWebcastPrepare.BeginDeleteFile("chat.asp", New AsyncCallback(AddressOf OnDeleteFile), PreWebcastPrepare)
             PreWebcastPrepare.BeginDeleteFile("text.asp", New AsyncCallback(AddressOf OnDeleteFile), PreWebcastPrepare)
-            PreWebcastPrepare.BeginDeleteFile("webcastdirect.xml", New AsyncCallback(AddressOf OnDeleteFile), PreWebcastPrepare)
+            PreWebcastPrepare.BeginDeleteFile("webcastredirect.xml", New AsyncCallback(AddressOf OnDeleteFile), PreWebcastPrepare)
 
             PreWebcastPrepare.BeginDeleteFile("ZenleriaSilverlight.xap", New AsyncCallback(AddressOf OnDeleteFile), PreWebcastPrepare)
 

@@ -71,6 +71,17 @@ Module screencaptureprocessing
     Private Declare Auto Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
 
     ''' <summary>
+    ''' Copies into g, at (0, 0), what the screen shows over control c, border included, as a
+    ''' window DC did. The area is clipped to the primary screen: under X a copy reaching off the
+    ''' screen fails with BadMatch.
+    ''' </summary>
+    Private Sub CopyControl(ByVal g As Graphics, ByVal c As Control)
+        Dim rc As Rectangle = If(c.Parent Is Nothing, c.Bounds, c.Parent.RectangleToScreen(c.Bounds))
+        Dim cl As Rectangle = Rectangle.Intersect(rc, Screen.PrimaryScreen.Bounds)
+        If cl.Width > 0 And cl.Height > 0 Then g.CopyFromScreen(cl.Location, New Point(cl.X - rc.X, cl.Y - rc.Y), cl.Size)
+    End Sub
+
+    ''' <summary>
     ''' Copies the chat view into ChatBrowserPic and pic, then writes the large slide, an optional
     ''' PNG and a thumbnail. The send button stays disabled if the save steps throw.
     ''' </summary>
@@ -79,27 +90,13 @@ Module screencaptureprocessing
         srcGraphics = Mainscreen.ChatBrowser.CreateGraphics
         graphics = Mainscreen.ChatBrowserPic.CreateGraphics
         Try
-            hdcDestination = graphics.GetHdc
-            hdcSrc = srcGraphics.GetHdc
-            hdcMemory = CreateCompatibleDC(hdcDestination)
-            bitmap = CreateCompatibleBitmap(hdcDestination, Mainscreen.ChatBrowser.ClientRectangle.Width, Mainscreen.ChatBrowser.ClientRectangle.Height)
-            ' A zero handle means the bitmap could not be created. The copy is then skipped, and
-            ' the steps below read whatever image ChatBrowserPic already held.
-            If Not bitmap = IntPtr.Zero Then
-                ' SelectObject returns the bitmap that was in the DC before, which is put back
-                ' before DeleteDC so the memory DC no longer holds the captured bitmap when
-                ' deleted.
-                hOld = SelectObject(hdcMemory, bitmap)
-                BitBlt(hdcMemory, 0, 0, Mainscreen.ChatBrowser.ClientRectangle.Width, Mainscreen.ChatBrowser.ClientRectangle.Height, hdcDestination, 0, 0, SRCCOPY)
-                SelectObject(hdcMemory, hOld)
-                DeleteDC(hdcMemory)
-                graphics.ReleaseHdc(hdcDestination)
-                ' Each FromHbitmap call builds its own Bitmap, so the two picture boxes do not
-                ' share one image object.
-                Mainscreen.ChatBrowserPic.Image = Image.FromHbitmap(bitmap)
-                Mainscreen.pic.Image = Image.FromHbitmap(bitmap)
-                Mainscreen.pic.Refresh()
-            End If
+            Dim shot As New Bitmap(Mainscreen.ChatBrowser.Width, Mainscreen.ChatBrowser.Height)
+            graphics = Graphics.FromImage(shot)
+            CopyControl(graphics, Mainscreen.ChatBrowser)
+            ' pic gets its own copy, so the two picture boxes do not share one image object.
+            Mainscreen.ChatBrowserPic.Image = shot
+            Mainscreen.pic.Image = New Bitmap(shot)
+            Mainscreen.pic.Refresh()
         Finally
 
         End Try
@@ -180,10 +177,7 @@ Module screencaptureprocessing
             ' The bitmap takes its resolution from the form's Graphics.
             bm = New System.Drawing.Bitmap(Mainscreen.Panel_Preview.Width, Mainscreen.Panel_Preview.Height, me_gr)
             bm_gr = Graphics.FromImage(bm)
-            bm_hdc = bm_gr.GetHdc()
-            me_hdc = GetWindowDC(Mainscreen.Panel_Preview.Handle)
-            BitBlt(bm_hdc, 0, 0, Mainscreen.Panel_Preview.Width, Mainscreen.Panel_Preview.Height, me_hdc, 0, 0, 13369376)
-            bm_gr.ReleaseHdc(bm_hdc)
+            CopyControl(bm_gr, Mainscreen.Panel_Preview)
             pThumbnail = bm.GetThumbnailImage(180, 135, Nothing, Nothing)
             Try
                 pThumbnail.Save(ThumbFileName, Imaging.ImageFormat.Jpeg)
@@ -236,20 +230,12 @@ Module screencaptureprocessing
         srcGraphics = Mainscreen.pcbFrame.CreateGraphics
         graphics = Mainscreen.pcbFrame.CreateGraphics
         Try
-            hdcDestination = graphics.GetHdc
-            hdcSrc = srcGraphics.GetHdc
-            hdcMemory = CreateCompatibleDC(hdcDestination)
-            bitmap = CreateCompatibleBitmap(hdcDestination, Mainscreen.pcbFrame.ClientRectangle.Width, Mainscreen.pcbFrame.ClientRectangle.Height)
-            If Not bitmap = IntPtr.Zero Then
-                hOld = SelectObject(hdcMemory, bitmap)
-                BitBlt(hdcMemory, 0, 0, Mainscreen.pcbFrame.ClientRectangle.Width, Mainscreen.pcbFrame.ClientRectangle.Height, hdcDestination, 0, 0, SRCCOPY)
-                SelectObject(hdcMemory, hOld)
-                DeleteDC(hdcMemory)
-                graphics.ReleaseHdc(hdcDestination)
-                Mainscreen.pcbFrame.Image = Image.FromHbitmap(bitmap)
-                Mainscreen.pic.Image = Image.FromHbitmap(bitmap)
-                Mainscreen.pic.Refresh()
-            End If
+            Dim shot As New Bitmap(Mainscreen.pcbFrame.Width, Mainscreen.pcbFrame.Height)
+            graphics = Graphics.FromImage(shot)
+            CopyControl(graphics, Mainscreen.pcbFrame)
+            Mainscreen.pcbFrame.Image = shot
+            Mainscreen.pic.Image = New Bitmap(shot)
+            Mainscreen.pic.Refresh()
         Finally
 
         End Try
@@ -322,13 +308,10 @@ Module screencaptureprocessing
             me_gr = Mainscreen.CreateGraphics()
             bm = New System.Drawing.Bitmap(Mainscreen.whiteboard.Width, Mainscreen.whiteboard.Height, me_gr)
             bm_gr = Graphics.FromImage(bm)
-            bm_hdc = bm_gr.GetHdc()
             ' pic is given bm before the copy and refreshed after it, so it shows the captured
             ' pixels.
             Mainscreen.pic.Image = bm
-            me_hdc = GetWindowDC(Mainscreen.whiteboard.Handle)
-            BitBlt(bm_hdc, 0, 0, Mainscreen.frmSS.Width, Mainscreen.frmSS.Height, me_hdc, 0, 0, 13369376)
-            bm_gr.ReleaseHdc(bm_hdc)
+            CopyControl(bm_gr, Mainscreen.whiteboard)
             Mainscreen.pic.Refresh()
             Try
                 If ProfileFormat = "AUDIO" Or ProfileFormat = "VIDEO" Then
@@ -397,20 +380,12 @@ Module screencaptureprocessing
         srcGraphics = Mainscreen.WebBrowser1.CreateGraphics
         graphics = Mainscreen.BrowserPicBox.CreateGraphics
         Try
-            hdcDestination = graphics.GetHdc
-            hdcSrc = srcGraphics.GetHdc
-            hdcMemory = CreateCompatibleDC(hdcDestination)
-            bitmap = CreateCompatibleBitmap(hdcDestination, Mainscreen.WebBrowser1.ClientRectangle.Width, Mainscreen.WebBrowser1.ClientRectangle.Height)
-            If Not bitmap = IntPtr.Zero Then
-                hOld = SelectObject(hdcMemory, bitmap)
-                BitBlt(hdcMemory, 0, 0, Mainscreen.WebBrowser1.ClientRectangle.Width, Mainscreen.WebBrowser1.ClientRectangle.Height, hdcDestination, 0, 0, SRCCOPY)
-                SelectObject(hdcMemory, hOld)
-                DeleteDC(hdcMemory)
-                graphics.ReleaseHdc(hdcDestination)
-                Mainscreen.BrowserPicBox.Image = Image.FromHbitmap(bitmap)
-                Mainscreen.pic.Image = Image.FromHbitmap(bitmap)
-                Mainscreen.pic.Refresh()
-            End If
+            Dim shot As New Bitmap(Mainscreen.WebBrowser1.Width, Mainscreen.WebBrowser1.Height)
+            graphics = Graphics.FromImage(shot)
+            CopyControl(graphics, Mainscreen.WebBrowser1)
+            Mainscreen.BrowserPicBox.Image = shot
+            Mainscreen.pic.Image = New Bitmap(shot)
+            Mainscreen.pic.Refresh()
         Finally
 
         End Try
@@ -640,25 +615,14 @@ Module screencaptureprocessing
             ErrorHandler("SC1C")
         End Try
         Try
-            hSDC = CreateDC("DISPLAY", "", "", "")
-            hMDC = CreateCompatibleDC(hSDC)
-            ' GetDeviceCaps indexes 8 and 10 return the display width and height in pixels. FW and
-            ' FH are public, so they keep the size of the last screen grab.
-            FW = GetDeviceCaps(hSDC, 8)
-            FH = GetDeviceCaps(hSDC, 10)
-            hBMP = CreateCompatibleBitmap(hSDC, FW, FH)
-            hBMPOld = SelectObject(hMDC, hBMP)
-            r = BitBlt(hMDC, 0, 0, FW, FH, hSDC, 0, 0, SRCCOPY)
-            ' Putting the old bitmap back detaches hBMP from the memory DC before the DC is
-            ' deleted. The return value is the same bitmap handle, so hBMP is unchanged.
-            hBMP = SelectObject(hMDC, hBMPOld)
-            r = DeleteDC(hSDC)
-            r = DeleteDC(hMDC)
-            Dim hBMP2 As New IntPtr(hBMP)
-            ' The GDI bitmap is deleted only after FromHbitmap has built the managed image from
-            ' it.
-            oBackground = Image.FromHbitmap(hBMP2)
-            DeleteObject(hBMP)
+            ' The primary screen is copied whole. FW and FH are public, so they keep the size of
+            ' the last screen grab.
+            FW = Screen.PrimaryScreen.Bounds.Width
+            FH = Screen.PrimaryScreen.Bounds.Height
+            oBackground = New Bitmap(FW, FH)
+            graphics = Graphics.FromImage(oBackground)
+            graphics.CopyFromScreen(Screen.PrimaryScreen.Bounds.Location, Point.Empty, New Size(FW, FH))
+            graphics.Dispose()
             Mainscreen.pic.Image = oBackground
             ' Clearing oBackground leaves the captured image reachable only through pic.Image,
             ' which the next step reads.
@@ -764,10 +728,8 @@ Module screencaptureprocessing
             me_gr = Mainscreen.CreateGraphics()
             bm = New System.Drawing.Bitmap(Mainscreen.frmSS.Width, Mainscreen.frmSS.Height, me_gr)
             bm_gr = Graphics.FromImage(bm)
-            bm_hdc = bm_gr.GetHdc()
-            me_hdc = GetWindowDC(Mainscreen.frmSS.Handle)
-            BitBlt(bm_hdc, 0, 0, Mainscreen.frmSS.Width, Mainscreen.frmSS.Height, me_hdc, 0, 0, 13369376)
-            bm_gr.ReleaseHdc(bm_hdc)
+            ' The slide show window, hosted inside frmSS, is drawn into the bitmap.
+            screenClassWindow.DrawToBitmap(bm, New Rectangle(0, 0, bm.Width, bm.Height))
             Mainscreen.pic.Image = bm
             pThumbnail = bm.GetThumbnailImage(180, 135, Nothing, Nothing)
             Try
@@ -946,10 +908,7 @@ Module screencaptureprocessing
                     me_gr = Mainscreen.CreateGraphics()
                     bm = New System.Drawing.Bitmap(Mainscreen.whiteboard.Width, Mainscreen.whiteboard.Height, me_gr)
                     bm_gr = Graphics.FromImage(bm)
-                    bm_hdc = bm_gr.GetHdc()
-                    me_hdc = GetWindowDC(Mainscreen.whiteboard.Handle)
-                    BitBlt(bm_hdc, 0, 0, Mainscreen.frmSS.Width, Mainscreen.frmSS.Height, me_hdc, 0, 0, 13369376)
-                    bm_gr.ReleaseHdc(bm_hdc)
+                    CopyControl(bm_gr, Mainscreen.whiteboard)
                     bm.Save(SaveFileDialog.FileName, Imaging.ImageFormat.Jpeg)
                 Catch ex As Exception
                 End Try
@@ -981,10 +940,7 @@ Module screencaptureprocessing
             bm = New System.Drawing.Bitmap(Mainscreen.frmSS.Width, Mainscreen.frmSS.Height, me_gr)
 
             bm_gr = Graphics.FromImage(bm)
-            bm_hdc = bm_gr.GetHdc()
-            me_hdc = GetWindowDC(Mainscreen.frmSS.Handle)
-            BitBlt(bm_hdc, 0, 0, Mainscreen.frmSS.Width, Mainscreen.frmSS.Height, me_hdc, 0, 0, 13369376)
-            bm_gr.ReleaseHdc(bm_hdc)
+            screenClassWindow.DrawToBitmap(bm, New Rectangle(0, 0, bm.Width, bm.Height))
 
             ' Clipboard calls need an STA thread, which the UI thread is.
             My.Computer.Clipboard.Clear()
@@ -1032,10 +988,7 @@ Module screencaptureprocessing
             bm = New System.Drawing.Bitmap(Mainscreen.pcbFrame.Width, Mainscreen.pcbFrame.Height, me_gr)
 
             bm_gr = Graphics.FromImage(bm)
-            bm_hdc = bm_gr.GetHdc()
-            me_hdc = GetWindowDC(Mainscreen.pcbFrame.Handle)
-            BitBlt(bm_hdc, 0, 0, Mainscreen.pcbFrame.Width, Mainscreen.pcbFrame.Height, me_hdc, 0, 0, 13369376)
-            bm_gr.ReleaseHdc(bm_hdc)
+            CopyControl(bm_gr, Mainscreen.pcbFrame)
 
             My.Computer.Clipboard.Clear()
             My.Computer.Clipboard.SetImage(bm)
@@ -1083,22 +1036,13 @@ Module screencaptureprocessing
             srcGraphics = Mainscreen.WebBrowser1.CreateGraphics
             graphics = Mainscreen.BrowserPicBox.CreateGraphics
             Try
-                hdcDestination = graphics.GetHdc
-                hdcSrc = srcGraphics.GetHdc
-                hdcMemory = CreateCompatibleDC(hdcDestination)
-                bitmap = CreateCompatibleBitmap(hdcDestination, Mainscreen.WebBrowser1.ClientRectangle.Width, Mainscreen.WebBrowser1.ClientRectangle.Height)
-                If Not bitmap = IntPtr.Zero Then
-                    hOld = SelectObject(hdcMemory, bitmap)
-                    BitBlt(hdcMemory, 0, 0, Mainscreen.WebBrowser1.ClientRectangle.Width, Mainscreen.WebBrowser1.ClientRectangle.Height, hdcDestination, 0, 0, SRCCOPY)
-                    SelectObject(hdcMemory, hOld)
-                    DeleteDC(hdcMemory)
-                    graphics.ReleaseHdc(hdcDestination)
-                    Mainscreen.BrowserPicBox.Image = Image.FromHbitmap(bitmap)
-                    My.Computer.Clipboard.Clear()
-                    ' A separate FromHbitmap call gives the clipboard its own image, apart from
-                    ' the one shown in BrowserPicBox.
-                    My.Computer.Clipboard.SetImage(Image.FromHbitmap(bitmap))
-                End If
+                Dim shot As New Bitmap(Mainscreen.WebBrowser1.Width, Mainscreen.WebBrowser1.Height)
+                graphics = Graphics.FromImage(shot)
+                CopyControl(graphics, Mainscreen.WebBrowser1)
+                Mainscreen.BrowserPicBox.Image = shot
+                My.Computer.Clipboard.Clear()
+                ' The clipboard gets its own copy, apart from the image shown in BrowserPicBox.
+                My.Computer.Clipboard.SetImage(New Bitmap(shot))
             Finally
 
             End Try

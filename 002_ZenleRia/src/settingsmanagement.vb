@@ -191,7 +191,6 @@ Module settingsmanagement
             SettingsOutputFileName.WriteLine("<SProfileNameWME>" + SProfileNameWME + "</SProfileNameWME>")
             SettingsOutputFileName.WriteLine("<SStreamFolder>" + SStreamFolder + "</SStreamFolder>")
             SettingsOutputFileName.WriteLine("<SLiveWebcast>" + CStr(SLiveWebcast) + "</SLiveWebcast>")
-            SettingsOutputFileName.WriteLine("<SAutoExternalCapture>" + CStr(SAutoExternalCapture) + "</SAutoExternalCapture>")
             SettingsOutputFileName.WriteLine("<SEncoderExclusiveMode>" + CStr(SEncoderExclusiveMode) + "</SEncoderExclusiveMode>")
             SettingsOutputFileName.WriteLine("<SDisableAudioPreviewing>" + CStr(SDisableAudioPreviewing) + "</SDisableAudioPreviewing>")
             SettingsOutputFileName.WriteLine("<SLockDeviceDetection>" + CStr(SLockDeviceDetection) + "</SLockDeviceDetection>")
@@ -317,6 +316,7 @@ Module settingsmanagement
             ServerSettingsOutputFileName.WriteLine("<SPushPull>" + SPushPull + "</SPushPull>")
             ServerSettingsOutputFileName.WriteLine("<SFTPServer>" + SFTPServer + "</SFTPServer>")
             ServerSettingsOutputFileName.WriteLine("<SFTPServerPort>" + CStr(SFTPServerPort) + "</SFTPServerPort>")
+            ServerSettingsOutputFileName.WriteLine("<SAutoExternalCapture>" + CStr(SAutoExternalCapture) + "</SAutoExternalCapture>")
 
             ServerSettingsOutputFileName.WriteLine("<SPushServer>" + SPushServer + "</SPushServer>")
             ServerSettingsOutputFileName.WriteLine("<SBitmapWidth>" + CStr(SBitmapWidth) + "</SBitmapWidth>")
@@ -901,7 +901,7 @@ Module settingsmanagement
                                     Try
                                         SAutoPrepVdesktop = xmlReader.ReadString
                                     Catch ex As Exception
-                                        STraceRuntime = 0
+                                        SAutoPrepVdesktop = 1
                                         ErrorHandler("SUR44")
                                     End Try
 
@@ -1101,7 +1101,7 @@ Module settingsmanagement
                             Select Case .Name
                                 Case "SBitmapWidth"
                                     Try
-                                        SBitmapWidth = xmlReader.ReadString
+                                        SBitmapWidth = xmlReader.ReadString : ImageWidth = SBitmapWidth
                                     Catch ex As Exception
                                         ErrorHandler("SLO6")
                                     End Try
@@ -1345,7 +1345,7 @@ Module settingsmanagement
                                     Try
                                         SUseZenleRiaService = xmlReader.ReadString
                                     Catch ex As Exception
-                                        SEnableCustomStartSlide = 0
+                                        SUseZenleRiaService = 0
                                         ErrorHandler("SL44")
                                     End Try
 
@@ -1353,7 +1353,7 @@ Module settingsmanagement
                                     Try
                                         SZenleRiaServiceAddress = xmlReader.ReadString
                                     Catch ex As Exception
-                                        SEnableCustomStartSlide = 0
+                                        SZenleRiaServiceAddress = "0.0.0.0"
                                         ErrorHandler("SL45")
                                     End Try
 
@@ -1545,13 +1545,13 @@ Module settingsmanagement
         End Try
 
         Try
-            FTPUsername = ServerUsername
+            ServerUsername = SFTPUsername
         Catch ex As Exception
             ErrorHandler("LMF34")
         End Try
 
         Try
-            FTPPassword = ServerPassword
+            ServerPassword = SFTPPassword
         Catch ex As Exception
             ErrorHandler("LMF36")
         End Try

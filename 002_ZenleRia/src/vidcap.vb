@@ -37,6 +37,36 @@ Partial Public Class vidcap
 
    
 
+    Private Sub Zoom75_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ZoomVidcap(0.75)
+    End Sub
+
+    Private Sub Zoom100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ZoomVidcap(1)
+    End Sub
+
+    Private Sub Zoom150_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ZoomVidcap(1.5)
+    End Sub
+
+    Private Sub Zoom200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ZoomVidcap(2)
+    End Sub
+
+    ''' <summary>
+    ''' Scales the window and its video frame from Vidcapsize, the window's 100% size, kept the
+    ''' first time it is zoomed.
+    ''' </summary>
+    Private Sub ZoomVidcap(ByVal Factor As Double)
+        Try
+            If Vidcapsize.IsEmpty Then Vidcapsize = Me.Size
+            Me.Size = New Size(CInt(Vidcapsize.Width * Factor), CInt(Vidcapsize.Height * Factor))
+            vidcapFrame.Size = Me.ClientSize
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
     Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
 
     End Sub

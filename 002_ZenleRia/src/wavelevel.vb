@@ -40,7 +40,10 @@ Module wavelevel
             ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, _
             ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+    Public Sub Sleep(ByVal dwMilliseconds As Integer)
+        System.Windows.Forms.Application.DoEvents()
+        System.Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
 
     Private Declare Function SystemParametersInfo Lib "USER32" Alias "SystemParametersInfoA" (ByVal uAction As Integer, _
             ByVal uParam As Integer, ByVal lpvParam As Integer, ByVal fuWinIni As Integer) As Integer
@@ -571,7 +574,7 @@ Module wavelevel
     Public FTPSite As String
     Public UploadLocalFilesLocation As String
     Public SourcePlayerFiles As String
-    Public ZenleRiaSettingsPath As String
+    Public ZenleRiaSettingsPath As String = System.IO.Path.GetPathRoot(My.Application.Info.DirectoryPath) & "ZenleriaStudioSettings\"
 
 
 
@@ -581,7 +584,7 @@ Module wavelevel
     Public gr_dest As Graphics
     Public slideheight As Integer
     Public tempheight As Double
-    Public ImageWidth As Int16
+    Public ImageWidth As Int16 = SBitmapWidth
     Public me_gr As Graphics
     Public bm_gr As Graphics
     Public bm_hdc As IntPtr
@@ -697,12 +700,12 @@ Module wavelevel
     Public CurrentSlide As Int32
     Public SlideRange As Int32
 
-    Public MarkerArrayText() As String
-    Public MarkerArrayTime() As String
+    Public MarkerArrayText(32767) As String
+    Public MarkerArrayTime(32767) As String
     Public SlideNumber As Long
 
-    Public ThumbnailArrayImage() As String
-    Public ThumbnailArrayTime() As Long
+    Public ThumbnailArrayImage(32767) As String
+    Public ThumbnailArrayTime(32767) As Long
     Public Slides As Int16
     Public MarkersOutputFileName As String   ' The output file name (ie. Markers.txt)
     Public SLIDESOutputFileName As String   ' The output file name (ie. Slides.txt)
@@ -730,8 +733,8 @@ Module wavelevel
 
 
 #Region "TimeLine Editor 2"
-    Public URLArrayText() As String
-    Public URLArrayTime() As String
+    Public URLArrayText(32767) As String
+    Public URLArrayTime(32767) As String
     Public Markers As Int16
     Public WebcastOutputFileName As String
     Public MarkerJobCompleted As Boolean
@@ -739,8 +742,8 @@ Module wavelevel
 
 
     Public CaptionSlide As Int32
-    Public SmilArrayTime() As String
-    Public SmilArrayCaption() As String
+    Public SmilArrayTime(32767) As String
+    Public SmilArrayCaption(32767) As String
     Public ArraySMILPosition As Long
     Public SMILOutputFileName As String
     Public TranscriptOutputFileName As String
@@ -779,7 +782,7 @@ Module wavelevel
 
 #End Region
 
-    Public CodeKey As String
+    Public CodeKey As String = "SettingsFileKey"
 
     Public Major As Integer
     Public Minor As Integer
@@ -813,7 +816,7 @@ Module wavelevel
     Public TempProfileFormat As String
     Public FileType As String
     Public previousprofile As Int32
-    Public WMEProfileArray(,) As String
+    Public WMEProfileArray(18, 2) As String
     Public FoundPresetinSettings As Boolean
     Public TotalProfiles As Int32
     Public lEncTime As Long
@@ -846,7 +849,7 @@ Module wavelevel
 
     Public WebUri As System.Uri
 
-    Public aryText() As String
+    Public aryText(7) As String
 
 
     Public ServerPrefix As String
@@ -900,7 +903,7 @@ Module wavelevel
     Public RegistrationUri As String
     Public HardwareRegistrationStatus As String
     Public StudioorProRegistrationCode As String
-    Public ErrorLogArray() As String
+    Public ErrorLogArray(32767) As String
     Public ErrorLogIncrementer As Int32
 
 #Region "ProFunctionality"
@@ -912,7 +915,7 @@ Module wavelevel
     Public SendURLPreviewURI As System.Uri
 
 #End Region
-    Public keyVal As Integer        '' Keyboard Key 
+    Public keyVal As Char        '' Keyboard Key 
     Public BrowserZoomLevel As String
     Public WebBrowserZoomLevel As String
 

@@ -97,7 +97,7 @@ Module zenleriaserver
                     ErrorHandler("WBSSA")
                 End Try
 
-            Case "Enotify"
+            Case "Enotify", "ManualUploadEnotify"
                 Mainscreen.StreamingStatus.Text = "Notifying by Email"
                 Mainscreen.StreamingStatus.Refresh()
                 Try
@@ -156,8 +156,8 @@ Module zenleriaserver
 
 
         End Select
-        ' This runs after every case, including an unknown CallString.
-        UniteServerClient.Close()
+        ' This runs after every case, including an unknown CallString; no case gives the shared client a value.
+        UniteServerClient?.Close()
     End Sub
     ''' <summary>
     ''' There is no exception handling here, so a failed call propagates to the caller before any
