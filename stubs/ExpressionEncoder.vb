@@ -1,8 +1,8 @@
 ' Stand-in for the Expression Encoder SDK (an encoder and its capture devices): a plain stand-in, not
 ' the real library. Its devices are a stand-in camera, microphone and "Screen Capture Source"; a live
 ' job records a test picture and tone with Debian's ffmpeg into its archive file for the session's
-' length, and keeps the script commands sent during the session in a side file next to it:
-' archive path & ".commands", one line per command: seconds (invariant culture) TAB type TAB command.
+' length, and keeps the script commands sent during the session in the archive itself: its metadata
+' tag "ScriptCommands" holds one line per command: seconds (invariant culture) TAB type TAB command.
 
 Namespace Microsoft.Expression.Encoder
 
@@ -40,14 +40,26 @@ Namespace Microsoft.Expression.Encoder
 
         Friend Shared Function ReadCommands(media As String) As List(Of ScriptCommand)
             Dim list As New List(Of ScriptCommand)
-            Dim side = OsPath(media) & ".commands"
-            If Not IO.File.Exists(side) Then Return list
-            For Each l In IO.File.ReadAllLines(side)
+            For Each l In Run("ffprobe", "-v error -show_entries format_tags=ScriptCommands -of default=nw=1:nk=1 " & Q(media)).Split(ChrW(10))
                 Dim f = l.Split(New Char() {ChrW(9)}, 3)
                 If f.Length = 3 Then list.Add(New ScriptCommand(f(1), f(2),
                     TimeSpan.FromSeconds(Double.Parse(f(0), Globalization.CultureInfo.InvariantCulture))))
             Next
             Return list
+        End Function
+
+        ' An ffmetadata file that gives the written file its "ScriptCommands" tag.
+        Friend Shared Function MetadataFile(commands As IEnumerable(Of ScriptCommand)) As String
+            Dim text As New Text.StringBuilder(";FFMETADATA1" & vbLf & "ScriptCommands=")
+            For Each c In commands
+                For Each ch In Line(c) & vbLf
+                    If "=;#\".Contains(ch) OrElse ch = vbLf Then text.Append("\"c)
+                    text.Append(ch)
+                Next
+            Next
+            Dim file = IO.Path.GetTempFileName()
+            IO.File.WriteAllText(file, text.Append(vbLf).ToString)
+            Return file
         End Function
     End Class
 
@@ -137,7 +149,7 @@ Namespace Microsoft.Expression.Encoder
         Inherits EventArgs
     End Class
 
-    ' A media file on disk, read with ffprobe; its script commands come from its side file.
+    ' A media file on disk, read with ffprobe, with the script commands kept in it.
     Public Class MediaItem
         Public Sub New(fileName As String)
             SourceFileName = Tool.OsPath(fileName)
@@ -171,7 +183,7 @@ Namespace Microsoft.Expression.Encoder
     End Class
 
     ' A transcoding job: each media item is re-encoded by ffmpeg into the output directory, and the
-    ' new file's side file keeps the item's script commands, with its markers as "MARKER" commands.
+    ' new file keeps the item's script commands, with its markers as "MARKER" commands.
     Public Class Job
         Public ReadOnly Property MediaItems As New List(Of MediaItem)
         Public Property OutputDirectory As String
@@ -184,7 +196,6 @@ Namespace Microsoft.Expression.Encoder
                 Dim name = If(item.OutputFileName, If(DefaultMediaOutputFileName, IO.Path.GetFileName(item.SourceFileName)))
                 Dim target = IO.Path.Combine(Tool.OsPath(OutputDirectory), name)
                 Dim same = String.Equals(IO.Path.GetExtension(target), IO.Path.GetExtension(item.SourceFileName), StringComparison.OrdinalIgnoreCase)
-                Tool.Run("ffmpeg", "-y -v error -i " & Tool.Q(item.SourceFileName) & If(same, " -c copy ", " ") & Tool.Q(target))
                 Dim all As New List(Of ScriptCommand)(item.ScriptCommands)
                 For Each m In item.Markers
                     Dim i = all.Count
@@ -193,11 +204,10 @@ Namespace Microsoft.Expression.Encoder
                     Loop
                     all.Insert(i, New ScriptCommand("MARKER", m.Value, m.Time))
                 Next
-                Dim text As New Text.StringBuilder
-                For Each c In all
-                    text.Append(Tool.Line(c)).Append(vbLf)
-                Next
-                IO.File.WriteAllText(target & ".commands", text.ToString)
+                Dim meta = Tool.MetadataFile(all)
+                Tool.Run("ffmpeg", "-y -v error -i " & Tool.Q(item.SourceFileName) & " -i " & Tool.Q(meta) &
+                         " -map 0 -map_metadata 1" & If(same, " -c copy ", " ") & Tool.Q(target))
+                IO.File.Delete(meta)
             Next
             RaiseEvent EncodeCompleted(Me, New EncodeCompletedEventArgs)
         End Sub
@@ -417,21 +427,29 @@ Namespace Microsoft.Expression.Encoder.Live
         End Sub
         Public Sub PickBestVideoFormat(size As Size, frameRate As Double)
         End Sub
-        ' The stand-in devices have no property dialogs.
+        ' A video device's property pages: a plain dialog naming the device and the page, with nothing to set.
         Public Function IsDialogSupported(dialog As Devices.ConfigurationDialog) As Boolean
-            Return False
+            Return VideoDevice IsNot Nothing
         End Function
         Public Sub ShowConfigurationDialog(dialog As Devices.ConfigurationDialog, parent As System.Runtime.InteropServices.HandleRef)
-            Throw New NotSupportedException("The stand-in device has no configuration dialog")
+            Using f As New Form With {.Text = VideoDevice.Name & " - " & dialog.ToString, .ClientSize = New Size(300, 90),
+                    .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterScreen}
+                Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Point(112, 55)}
+                f.Controls.Add(New Label With {.Text = "The stand-in device has no settings.", .AutoSize = True, .Location = New Point(12, 20)})
+                f.Controls.Add(ok)
+                f.AcceptButton = ok
+                f.ShowDialog()
+            End Using
         End Sub
     End Class
 
     ' A live encoding job. Between StartEncoding and StopEncoding it keeps the sent script commands with
-    ' their elapsed times in each archive's side file; StopEncoding writes each archive with ffmpeg.
+    ' their elapsed times; StopEncoding writes each archive, with those commands in it, with ffmpeg.
     Public Class LiveJob
         Implements IDisposable
         Private ReadOnly _clock As New Diagnostics.Stopwatch
         Private ReadOnly _archives As New List(Of String)
+        Private ReadOnly _commands As New List(Of ScriptCommand)
 
         Private Function ActiveSource() As LiveDeviceSource
             For Each d In DeviceSources
@@ -491,7 +509,7 @@ Namespace Microsoft.Expression.Encoder.Live
         End Sub
 
         Public Sub GenerateStreamFormatFile(fileName As String)
-            Record(fileName, 0)
+            Record(fileName, 0, _commands)
         End Sub
 
         Public Sub StartEncoding()
@@ -504,9 +522,7 @@ Namespace Microsoft.Expression.Encoder.Live
                 If TypeOf f Is FileArchivePublishFormat Then _archives.Add(Tool.OsPath(CType(f, FileArchivePublishFormat).OutputFileName))
             Next
             If push Then RaiseEvent AcquireCredentials(Me, New AcquireCredentialsEventArgs)
-            For Each a In _archives
-                IO.File.WriteAllText(a & ".commands", "")
-            Next
+            _commands.Clear()
             _IsCapturing = True
             _clock.Restart()
             RaiseEvent Status(Me, New EncodeStatusEventArgs(EncodeStatus.Running))
@@ -519,7 +535,7 @@ Namespace Microsoft.Expression.Encoder.Live
             _clock.Stop()
             Try
                 For Each a In _archives
-                    Record(a, _clock.Elapsed.TotalSeconds)
+                    Record(a, _clock.Elapsed.TotalSeconds, _commands)
                 Next
             Finally
                 _IsCapturing = False
@@ -527,11 +543,14 @@ Namespace Microsoft.Expression.Encoder.Live
             End Try
         End Sub
 
-        Private Shared Sub Record(fileName As String, seconds As Double)
+        Private Shared Sub Record(fileName As String, seconds As Double, commands As List(Of ScriptCommand))
             Dim ext = IO.Path.GetExtension(fileName).ToLowerInvariant
             Dim codecs = If(ext = ".wmv" OrElse ext = ".asf" OrElse ext = ".wma", " -c:v wmv2 -b:v 300k -c:a wmav2 -b:a 64k -f asf ", " ")
-            Tool.Run("ffmpeg", "-y -v error -f lavfi -i testsrc=size=320x240:rate=5 -f lavfi -i sine=frequency=440:sample_rate=22050 -t " &
+            Dim meta = Tool.MetadataFile(commands)
+            Tool.Run("ffmpeg", "-y -v error -f lavfi -i testsrc=size=320x240:rate=5 -f lavfi -i sine=frequency=440:sample_rate=22050 -i " &
+                     Tool.Q(meta) & " -map 0 -map 1 -map_metadata 2 -t " &
                      Math.Max(seconds, 0.2).ToString("0.###", Globalization.CultureInfo.InvariantCulture) & codecs & Tool.Q(fileName))
+            IO.File.Delete(meta)
         End Sub
 
         Public Function AddScriptCommand(type As String, command As String) As ScriptCommand
@@ -540,10 +559,7 @@ Namespace Microsoft.Expression.Encoder.Live
 
         ' Keeps the command, at its time, with each archive of the running session.
         Public Sub SendScriptCommand(command As ScriptCommand)
-            If Not IsCapturing Then Return
-            For Each a In _archives
-                IO.File.AppendAllText(a & ".commands", Tool.Line(command) & vbLf)
-            Next
+            If IsCapturing Then _commands.Add(command)
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose

@@ -2,8 +2,8 @@
 ' settings/controls objects), with the members the studio uses. It is a stand-in written for this
 ' project, not the control. It renders nothing (a black panel naming the file). Setting URL to a media
 ' file starts playback at once; a clock then follows playback time and raises ScriptCommand for each
-' script command kept in the sidecar file "<media path>.commands" (one per line: seconds in invariant
-' culture, TAB, type, TAB, command) as playback reaches its time. A URL that is no local file (a live
+' script command kept in the media file (as the encoder stand-in keeps them: its "ScriptCommands" tag)
+' as playback reaches its time. A URL that is no local file (a live
 ' http/mms stream, a missing file) cannot be played here: MediaError is raised.
 Namespace WMPLib
 
@@ -84,14 +84,7 @@ Namespace AxWMPLib
                 If Not File.Exists(f) Then
                     failed = True ' reported from the clock, after the setter returns, as the control does
                 Else
-                    commands = New List(Of Tuple(Of Double, String, String))
-                    If File.Exists(f & ".commands") Then
-                        For Each line In File.ReadAllLines(f & ".commands")
-                            Dim p = line.Split({ControlChars.Tab}, 3)
-                            If p.Length = 3 Then commands.Add(Tuple.Create(Double.Parse(p(0), Globalization.CultureInfo.InvariantCulture), p(1), p(2)))
-                        Next
-                    End If
-                    commands = commands.OrderBy(Function(c) c.Item1).ToList()
+                    commands = Microsoft.Expression.Encoder.Tool.ReadCommands(f).Select(Function(c) Tuple.Create(c.Time.TotalSeconds, c.Type, c.Command)).OrderBy(Function(c) c.Item1).ToList()
                     RaiseEvent OpenStateChange(Me, New _WMPOCXEvents_OpenStateChangeEvent)
                     clock.Start()
                 End If

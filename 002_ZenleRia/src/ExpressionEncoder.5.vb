@@ -412,6 +412,7 @@ Partial Module expressionencoder
             ElseIf e.Status = EncodeStatus.PushBroadcastPublishingResumed Then
 
             ElseIf e.Status = EncodeStatus.PushBroadcastPublishingStarted Then
+                Encoderjopstarttime = TimeOfDay()
 
             End If
         Catch ex As Exception

@@ -333,7 +333,7 @@ Partial Public Class Mainscreen
             End Try
             Try
 
-
+                lEncTime = ExpressionCurrentTime()
                 wavelevel.SlideNumber = lEncTime
 
 

@@ -436,7 +436,7 @@ StartOver202:
             Status_txt.ForeColor = System.Drawing.Color.Black
             Status_txt.Text = "Ready"
             ' Example: Path "C:\Slides" and FileName "a.png" give "C:\Slides\a.png".
-            BrowsePicLocation = ImageBrowser_File1.Path & "\" & ImageBrowser_File1.FileName
+            BrowsePicLocation = IO.Path.Combine(ImageBrowser_File1.Path, ImageBrowser_File1.FileName)
             Try
                 ' Image.FromFile keeps the file open until the Image is disposed, so the previewed
                 ' file stays locked while shown.

@@ -344,9 +344,9 @@ Partial Public Class Mainscreen
         End Try
 
         Try
-            ' Appends the selected subfolder on every click, so each click goes one level deeper,
+            ' Descends into the selected subfolder only when the folder holds no session yet,
             ' e.g. "D:\Sessions" plus "S1" gives "D:\Sessions\S1".
-            PreviewDirListBox1.Path = PreviewDirListBox1.Path + "\" + CStr(PreviewDirListBox1.SelectedItem)
+            If Not File.Exists(PreviewDirListBox1.Path + "\" + "stream_001.wmv") Then PreviewDirListBox1.Path = PreviewDirListBox1.Path + "\" + CStr(PreviewDirListBox1.SelectedItem)
         Catch ex As Exception
         End Try
 
@@ -527,7 +527,7 @@ Partial Public Class Mainscreen
 
             BrowsePicLocation = AppPathy + SourcePlayerFiles + "presentationstarts.bmp"
             Try
-                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation)
+                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ' The marker is the next slide number, e.g. 4 slides sent gives 5.
                 Startmarker = Slides + 1
                 ImageBrowser_SendFile_btn.Enabled = True

@@ -30,7 +30,7 @@ Partial Public Class Mainscreen
             Try
                 ' Bitmap.FromFile keeps the file open for as long as the image exists, so
                 ' technicaldifficulties.bmp stays locked while it is shown.
-                BrowsePic.Image = System.Drawing.Bitmap.FromFile(BrowsePicLocation)
+                BrowsePic.Image = System.Drawing.Bitmap.FromFile(BrowsePicLocation.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
                 ' The send button is enabled only when the image loaded, and disabled otherwise,
                 ' so an unreadable slide cannot be sent.
@@ -90,7 +90,7 @@ Partial Public Class Mainscreen
                 Browser_SendImage_btn.Enabled = False
 
                 'Creates the blackback placeholder image
-                AutobmWb1 = New Bitmap(AppPathy & SourcePlayerFiles & "blackbox.bmp")
+                AutobmWb1 = New Bitmap((AppPathy & SourcePlayerFiles & "blackbox.bmp").Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ' The placeholder bitmap loads before the timer starts. If blackbox.bmp cannot be
                 ' loaded, the exception skips this line, so the timer stays off while the five
                 ' capture buttons above stay disabled.

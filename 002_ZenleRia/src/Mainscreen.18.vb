@@ -495,12 +495,12 @@ Partial Public Class Mainscreen
 
         Try
             ' DriveListBox.Drive returns text such as "e: [LABEL]". The first two characters give
-            ' "e:", and adding a backslash gives the root "e:\".
-            TempUSBPath = Mid(CopytoUsbDriveListBox.Drive, 1, 2) & "\"
-            ' The whole session folder is copied to the drive root under the selected folder name,
+            ' "e:", and adding a backslash gives the root "e:\" (a root "/" gives "\").
+            TempUSBPath = Mid(CopytoUsbDriveListBox.Drive, 1, 2).TrimEnd("/"c) & "\"
+            ' The whole session folder is copied to the drive root under the session folder's name,
             ' overwriting existing files. Any failure goes to the Catch, which shows the failure
             ' message and re-enables the button.
-            My.Computer.FileSystem.CopyDirectory(PreviewDirListBox1.Path, TempUSBPath & PreviewDirListBox1.SelectedItem.ToString, True)
+            My.Computer.FileSystem.CopyDirectory(PreviewDirListBox1.Path, TempUSBPath & My.Computer.FileSystem.GetName(PreviewDirListBox1.Path), True)
             FormResponse = -9999
             OpenMessageBox("Mainscreen", "", "The session has been copied to the external drive.", MessageBoxButtons.OK, 1)
             Do Until FormResponse = 1

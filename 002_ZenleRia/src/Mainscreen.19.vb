@@ -33,7 +33,7 @@ Partial Public Class Mainscreen
 
             Try
                 ' Image.FromFile keeps the bitmap file locked while the image is in use.
-                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation)
+                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ' The send button is enabled only when the slide image decoded; a failed load
                 ' disables it.
                 ImageBrowser_SendFile_btn.Enabled = True
@@ -168,7 +168,7 @@ Partial Public Class Mainscreen
             wavelevel.BrowsePicLocation = AppPathy & SourcePlayerFiles & "resumingfrombreak.bmp"
 
             Try
-                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation)
+                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ImageBrowser_SendFile_btn.Enabled = True
 
             Catch ex As Exception
@@ -203,7 +203,7 @@ Partial Public Class Mainscreen
             wavelevel.BrowsePicLocation = AppPathy & SourcePlayerFiles & "theeventisabouttostart.bmp"
 
             Try
-                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation)
+                BrowsePic.Image = System.Drawing.Image.FromFile(BrowsePicLocation.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ImageBrowser_SendFile_btn.Enabled = True
 
             Catch ex As Exception
@@ -297,11 +297,13 @@ Partial Public Class Mainscreen
 
         End Try
 
-        ' The HEAD request just started runs on its own thread, so the counter read here reflects
-        ' earlier attempts, not this one. At 0 the indicator turns green and checking stops; at 1
+        ' The HEAD request just started runs on its own thread; the counter is read once it has
+        ' finished (waiting up to one timer interval; one still running is read on a later tick).
+        ' At 0 the indicator turns green and checking stops; at 1
         ' or 2 it turns orange and the timer keeps polling; above 2 it turns red and polling
         ' stops. For example, three failed requests give 3, which shows red.
         Try
+            If SlideDeliveryThread IsNot Nothing AndAlso Not SlideDeliveryThread.Join(VerifySlideTimer.Interval) Then Exit Sub
             If SlideVerificationCounter = 0 Then
 
                 SlideVerificationIndicator.BackColor = Color.Green
@@ -780,9 +782,7 @@ Partial Public Class Mainscreen
             Status_txt.Text = "Whiteboard"
             WhiteboardDrawState = "Freehand"
 
-            ' Graphics from CreateGraphics draw straight onto the control's surface, so its
-            ' strokes are not kept when the control repaints.
-            g1 = whiteboard.CreateGraphics
+            g1 = Graphics.FromImage(b)
         Catch ex As Exception
             errorhandling.ErrorHandler("WBRD1")
         End Try

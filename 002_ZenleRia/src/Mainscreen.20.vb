@@ -125,8 +125,8 @@ Partial Public Class Mainscreen
             ErrorHandl = ex
         End Try
         Try
-            ' Only the .bmp type is offered in the save dialog.
-            whiteboard_SaveFileDialog.Filter = "Whiteboard Image (*.bmp)|*.bmp"
+            ' WhiteBoardSave writes JPEG, so the dialog offers .jpg.
+            whiteboard_SaveFileDialog.Filter = "Whiteboard Image (*.jpg)|*.jpg"
             whiteboard_SaveFileDialog.Title = "Save the Whiteboard"
         Catch ex As Exception
             ErrorHandl1 = ex
@@ -178,6 +178,7 @@ Partial Public Class Mainscreen
         Try
 
             g1.Clear(Color.Transparent)
+            whiteboard.Image = b
             ' Refresh repaints at once so the cleared board shows immediately.
             whiteboard.Refresh()
         Catch ex As Exception
@@ -345,6 +346,10 @@ Partial Public Class Mainscreen
         End Try
         Try
             whiteboardHasClicked = 1
+            ' The pen takes the colour box and the width slider; Erase wipes the layer back to transparent.
+            WhiteboardCurrentPen = New Pen(whiteboard_colorbox.BackColor, WhiteBoard_PenWidth_slider.Value)
+            If WhiteboardDrawState = "Erase" Then WhiteboardCurrentPen.Color = Color.Transparent
+            g1.CompositingMode = IIf(WhiteboardDrawState = "Erase", Drawing2D.CompositingMode.SourceCopy, Drawing2D.CompositingMode.SourceOver)
         Catch ex As Exception
             'This is the commencment flag in collecting two points for the start of the line drawing
             'when drawing triangles,lines and square.
@@ -369,6 +374,44 @@ Partial Public Class Mainscreen
         Catch ex As Exception
             ErrorHandl2 = ex
         End Try
+    End Sub
+
+    Private Sub whiteboard_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles whiteboard.MouseMove
+        Dim ErrorHandl As Exception
+
+        Try
+            ' Freehand and Erase strokes: one segment from the last point per move while pressed.
+            If whiteboardHasClicked = 1 And (WhiteboardDrawState = "Freehand" Or WhiteboardDrawState = "Erase") Then
+                g1.DrawLine(WhiteboardCurrentPen, Whiteboardx1, Whiteboardy1, e.X, e.Y)
+                Whiteboardx1 = e.X
+                Whiteboardy1 = e.Y
+                whiteboard.Invalidate()
+            End If
+        Catch ex As Exception
+            ErrorHandl = ex
+        End Try
+    End Sub
+
+    Private Sub whiteboard_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles whiteboard.MouseUp
+        Dim ErrorHandl As Exception
+
+        Try
+            ' Box, circle and line run from the press point to the release point (board coordinates);
+            ' Text puts the typed text at the release point in the dialog's font.
+            WhiteboardRectangle = New Rectangle(Math.Min(Whiteboardx1, e.X), Math.Min(Whiteboardy1, e.Y), Math.Abs(e.X - Whiteboardx1), Math.Abs(e.Y - Whiteboardy1))
+            If whiteboardisDrag And WhiteboardDrawState = "Square" Then g1.DrawRectangle(WhiteboardCurrentPen, WhiteboardRectangle)
+            If whiteboardisDrag And WhiteboardDrawState = "Circle" Then g1.DrawEllipse(WhiteboardCurrentPen, WhiteboardRectangle)
+            If whiteboardisDrag And WhiteboardDrawState = "Line" Then g1.DrawLine(WhiteboardCurrentPen, Whiteboardx1, Whiteboardy1, e.X, e.Y)
+            If whiteboardHasClicked = 1 And WhiteboardDrawState = "Text" Then
+                textPoint = e.Location
+                g1.DrawString(WhiteBoardTextEntryBox_tbox.Text, Whiteboard_FontDialog.Font, New SolidBrush(whiteboard_colorbox.BackColor), textPoint)
+            End If
+            whiteboard.Invalidate()
+        Catch ex As Exception
+            ErrorHandl = ex
+        End Try
+        whiteboardHasClicked = 0
+        whiteboardisDrag = False
     End Sub
 
     Private Sub WhiteBoardTextEntryBox_tbox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WhiteBoardTextEntryBox_tbox.TextChanged

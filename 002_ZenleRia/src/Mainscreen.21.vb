@@ -397,12 +397,12 @@ Partial Public Class Mainscreen
     Private Sub GTrackBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GTrackBar1.ValueChanged
         Try
             If wavelevel.ProfileFormat = "VIDEO" Then
-                ' The 0–100 slider maps to a 0–1 mix level, e.g. 75 gives 0.75. Only the VIDEO and
-                ' VDESKTOP profiles have a device job, so other formats ignore the slider.
+                ' The 0–100 slider maps to a 0–1 mix level, e.g. 75 gives 0.75. For VDESKTOP too the
+                ' microphone is on encoderjob (encoderdesktopjob only previews the camera).
                 expressionencoder.encoderjob.DeviceSources(0).SetAudioInputMixLevel(settingsmanagement.SAudioInputLine, Me.GTrackBar1.Value / 100)
             End If
             If wavelevel.ProfileFormat = "VDESKTOP" Then
-                expressionencoder.encoderdesktopjob.DeviceSources(0).SetAudioInputMixLevel(settingsmanagement.SAudioInputLine, Me.GTrackBar1.Value / 100)
+                expressionencoder.encoderjob.DeviceSources(0).SetAudioInputMixLevel(settingsmanagement.SAudioInputLine, Me.GTrackBar1.Value / 100)
             End If
         Catch exc As Exception
         End Try

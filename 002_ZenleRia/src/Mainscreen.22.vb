@@ -26,7 +26,7 @@ Partial Public Class Mainscreen
     Private Sub BrowsePic_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles BrowsePic.DragDrop
 
         Try
-            CustomSlideLoaded = 0
+            CustomSlideLoaded = 1
 
             Status_txt.ForeColor = Drawing.Color.Black 'changes status color to black and tells user the program is ready
             Status_txt.Text = "Ready"
@@ -34,7 +34,8 @@ Partial Public Class Mainscreen
 
             Try
 
-                BrowsePic.Image = Drawing.Image.FromFile(CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString)
+                BrowsePicLocation = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
+                BrowsePic.Image = Drawing.Image.FromFile(BrowsePicLocation)
                 'activates the send file button for the user
                 ImageBrowser_SendFile_btn.Enabled = True
 

@@ -59,7 +59,7 @@ Partial Public Class Mainscreen
                     Try
                         ' In live mode a failed load is swallowed here, so the previous image
                         ' stays and GRU10 is not raised.
-                        PreviewPictureBox.Image = System.Drawing.Image.FromFile(wavelevel.SubFolderPath + "\" + wavelevel.tempImage)
+                        PreviewPictureBox.Image = System.Drawing.Image.FromFile(Replace(wavelevel.SubFolderPath + "\" + wavelevel.tempImage, "\", IO.Path.DirectorySeparatorChar))
                         Exit Sub
                     Catch ex As Exception
                     End Try
@@ -85,7 +85,7 @@ Partial Public Class Mainscreen
 
 
                     ' FromFile keeps the JPG file locked while the image is in use.
-                    PreviewPictureBox.Image = System.Drawing.Image.FromFile(wavelevel.tempImage)
+                    PreviewPictureBox.Image = System.Drawing.Image.FromFile(Replace(wavelevel.tempImage, "\", IO.Path.DirectorySeparatorChar))
 
 
                 Catch ex As Exception
@@ -108,7 +108,7 @@ Partial Public Class Mainscreen
                     wavelevel.tempImage = wavelevel.CompleteFilePath + "\" + wavelevel.tempImage
 
 
-                    PreviewPictureBox.Image = System.Drawing.Image.FromFile(wavelevel.tempImage)
+                    PreviewPictureBox.Image = System.Drawing.Image.FromFile(Replace(wavelevel.tempImage, "\", IO.Path.DirectorySeparatorChar))
 
 
                 Catch ex As Exception

@@ -108,6 +108,10 @@ Partial Public Class Mainscreen
         Try
             WhiteboardDrawState = "Freehand"
             WhiteBoardTextFollow_label.Visible = False
+            ' Drawing goes into b, a transparent layer shown as the board's Image over its BackgroundImage.
+            b = New Bitmap(whiteboard.Width, whiteboard.Height)
+            whiteboard.Image = b
+            g1 = Graphics.FromImage(b)
         Catch ex As Exception
 
         End Try

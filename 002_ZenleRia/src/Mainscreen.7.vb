@@ -969,7 +969,7 @@ EndTryRunAsServer:
 
                     ' Image.FromFile throws if the start slide is missing. The catch only logs it,
                     ' and the session still starts.
-                    BrowsePic.Image = Image.FromFile(BrowsePicLocation)
+                    BrowsePic.Image = Image.FromFile(BrowsePicLocation.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
                     ' Calls the zoom handler directly with no event arguments.
                     Image_Zoomin_button_Click(Image_Zoomin_button, Nothing)

@@ -28,9 +28,9 @@ Partial Module expressionencoder
         SourceFileName = SubFolderPath & "\" & "stream_001.wmv"
 
         'Initialize the media item and encodind job classes:
-        MarkersMediaItem = New MediaItem(SourceFileName)
-        MarkersJob = New Job
         Try
+            MarkersMediaItem = New MediaItem(SourceFileName)
+            MarkersJob = New Job
             RunCodeStats("ECM10")
             '***** 
             'New Stuff Part 1 
@@ -299,7 +299,7 @@ Partial Module expressionencoder
                 SilverlightMarkersOutputFileName.Close()
             End If
         Catch ex As Exception
-            SilverlightMarkersOutputFileName.Close()
+            SilverlightMarkersOutputFileName?.Close()
             ErrorHandler("ECM08")
         End Try
 
@@ -322,7 +322,7 @@ Partial Module expressionencoder
                     ThumbanilsOutputFileName.Close()
                 End If
             Catch ex As Exception
-                ThumbanilsOutputFileName.Close()
+                ThumbanilsOutputFileName?.Close()
                 ErrorHandler("ETM")
             End Try
         Catch ex As Exception
@@ -362,7 +362,7 @@ Partial Module expressionencoder
                     ThumbanilsOutputFileName.Close()
                 End If
             Catch ex As Exception
-                ThumbanilsOutputFileName.Close()
+                ThumbanilsOutputFileName?.Close()
                 ErrorHandler("ETM5")
             End Try
         Catch ex As Exception
@@ -430,7 +430,7 @@ Partial Module expressionencoder
                 End If
             End If
         Catch ex As Exception
-            UrlsOutput_file.Close()
+            UrlsOutput_file?.Close()
             ErrorHandler("PSA50")
         End Try
         '----------------------------------------------
@@ -477,7 +477,7 @@ Partial Module expressionencoder
             End If
 
         Catch ex As Exception
-            SilverlightFlashSlidesOutputFileName.Close()
+            SilverlightFlashSlidesOutputFileName?.Close()
             ErrorHandler("ECM11")
         End Try
 
@@ -580,7 +580,7 @@ Partial Module expressionencoder
 
             End If
         Catch ex As Exception
-            SLIDESOutputFileName_file.Close()
+            SLIDESOutputFileName_file?.Close()
             ErrorHandler("PSA30")
         End Try
         '
@@ -642,7 +642,7 @@ Partial Module expressionencoder
                 End If
             End If
         Catch ex As Exception
-            SLIDESOutputFileName_file_print.Close()
+            SLIDESOutputFileName_file_print?.Close()
             ErrorHandler("ECM55")
         End Try
 
@@ -713,8 +713,8 @@ Partial Module expressionencoder
                 End If
             End If
         Catch ex As Exception
-            PodcastOutputFileName_file.Close()
-            PodcastOutputFileName_file_pod.Close()
+            PodcastOutputFileName_file?.Close()
+            PodcastOutputFileName_file_pod?.Close()
             ErrorHandler("PSA52")
         End Try
 
@@ -800,7 +800,7 @@ Partial Module expressionencoder
             ' The original must be gone before the rename, because FileInfo.MoveTo throws when the
             ' destination already exists. If this delete fails, the rename below fails too and
             ' stream_002.wmv stays next to the original.
-            System.IO.File.Delete(SubFolderPath & "\" & "stream_001.wmv")
+            If System.IO.File.Exists(SubFolderPath & "\" & "stream_002.wmv") Then System.IO.File.Delete(SubFolderPath & "\" & "stream_001.wmv")
         Catch ex As Exception
             ErrorHandler("ECM40")
         End Try

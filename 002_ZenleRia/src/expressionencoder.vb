@@ -148,10 +148,9 @@ Partial Module expressionencoder 'Module code for expression encoder including t
         ' Encoderjopstarttime was taken the same way on the same day.
         EncoderJobInsertURlTime = TimeOfDay 'Get new time
         InsertURLTimeDifference = EncoderJobInsertURlTime.Subtract(Encoderjopstarttime) 'get the difference in time from url insert and encoder start time.
-        ' The seconds are added to lTotalSecondsElapsed, not assigned to it, so the result also
-        ' holds whatever it contained before this call. Milliseconds are dropped. Example: 1 day,
+        ' The whole seconds since the start. Milliseconds are dropped. Example: 1 day,
         ' 2 h, 3 min, 4 s gives 86400 + 7200 + 180 + 4 = 93784.
-        lTotalSecondsElapsed += InsertURLTimeDifference.Days * 86400 '24 hours difference is 86400 seconds.
+        lTotalSecondsElapsed = InsertURLTimeDifference.Days * 86400 '24 hours difference is 86400 seconds.
         lTotalSecondsElapsed += InsertURLTimeDifference.Hours * 60 * 60 ' 1 hour has 3600 seconds.
         lTotalSecondsElapsed += InsertURLTimeDifference.Minutes * 60
         lTotalSecondsElapsed += InsertURLTimeDifference.Seconds

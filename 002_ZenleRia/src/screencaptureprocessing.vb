@@ -311,7 +311,7 @@ Module screencaptureprocessing
             ' pic is given bm before the copy and refreshed after it, so it shows the captured
             ' pixels.
             Mainscreen.pic.Image = bm
-            CopyControl(bm_gr, Mainscreen.whiteboard)
+            Mainscreen.whiteboard.DrawToBitmap(bm, New Rectangle(0, 0, bm.Width, bm.Height))
             Mainscreen.pic.Refresh()
             Try
                 If ProfileFormat = "AUDIO" Or ProfileFormat = "VIDEO" Then
@@ -641,7 +641,7 @@ Module screencaptureprocessing
             ' screenshot is stretched to the box shape.
             tempheight = ImageWidth / (Mainscreen.pic.Width / Mainscreen.pic.Height)
             bm_source = New Bitmap(Mainscreen.pic.Image)
-            bm_dest = New Bitmap(ImageWidth, tempheight)
+            bm_dest = New Bitmap(ImageWidth, CInt(tempheight))
             temphr = tempheight
             gr_dest = Graphics.FromImage(bm_dest)
             ' Drawing one pixel past the right and bottom edges lets the scaled image fill the
@@ -908,7 +908,7 @@ Module screencaptureprocessing
                     me_gr = Mainscreen.CreateGraphics()
                     bm = New System.Drawing.Bitmap(Mainscreen.whiteboard.Width, Mainscreen.whiteboard.Height, me_gr)
                     bm_gr = Graphics.FromImage(bm)
-                    CopyControl(bm_gr, Mainscreen.whiteboard)
+                    Mainscreen.whiteboard.DrawToBitmap(bm, New Rectangle(0, 0, bm.Width, bm.Height))
                     bm.Save(SaveFileDialog.FileName, Imaging.ImageFormat.Jpeg)
                 Catch ex As Exception
                 End Try

@@ -1,0 +1,1 @@
+setInterval(function () { document.getElementById("log").src = "text.asp"; }, 5000);

@@ -1,0 +1,1 @@
+<html><body><pre><!--#include file="chatlog.txt"--></pre></body></html>
