@@ -2584,7 +2584,7 @@ ByVal e As FTPConnectionEventArgs) Handles UploadPostFiles.Closed
                 Try
 
 
-                    SendSMTPMail(PresenterEmailString, PresenterEmailString, "ZenleRia Posting: " & manftpfolder.ToString, templink)
+                    SendSMTPMail(manftpemail, manftpemail, "ZenleRia Posting: " & manftpfolder.ToString, templink)
 
                 Catch ex As Exception
 

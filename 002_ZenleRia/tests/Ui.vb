@@ -10,10 +10,16 @@ Public Module Ui
     Public Answer As Integer = 1
     Public Messages As New List(Of String)
 
+    Private ended As Boolean
+
+    ''' <summary>Starts the studio's thread; again after the studio exited (its forms start anew).</summary>
     Private Sub StartThread()
-        If uiThread IsNot Nothing Then Return
+        If uiThread IsNot Nothing AndAlso Not ended Then Return
+        If uiThread IsNot Nothing Then uiThread.Join()
+        ended = False
         Dim ready As New Threading.ManualResetEvent(False)
         uiThread = New Threading.Thread(Sub()
+                                            AddHandler Application.ApplicationExit, Sub() ended = True
                                             marshal = New Control()
                                             marshal.CreateControl()
                                             Dim handle = marshal.Handle
