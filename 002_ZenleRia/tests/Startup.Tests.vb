@@ -26,3 +26,21 @@ Public Class StartupTests
         Assert.True(File.Exists(ZenleRia.wavelevel.ZenleRiaSettingsPath.Replace("\", "/") & "usersettings.xml"))
     End Sub
 End Class
+
+Public Class ExitTests
+    <Fact>
+    Public Sub ExitKeepsTheMixerLevelWritesTheErrorLogAndCloses()
+        Dim m = StartupTests.Main()
+        Dim logs = ZenleRia.wavelevel.ZenleRiaSettingsPath.Replace("\", "/") & "errorlogs"
+        Dim before = Directory.GetFiles(logs).Length
+        Ui.Run(Sub()
+                   ZenleRia.errorhandling.ErrorHandler("TEST1")
+                   ZenleRia.errorhandling.ErrorHandler("TEST2")
+                   m.GTrackBar1.Value = 73
+                   m.ExitButton.PerformClick()
+               End Sub)
+        Assert.Equal(73, ZenleRia.My.MySettings.Default.sMixerLevel)
+        Assert.True(Directory.GetFiles(logs).Length > before)
+        Assert.False(Ui.Run(Function() m.Visible))
+    End Sub
+End Class
