@@ -54,14 +54,13 @@ Partial Public Class vidcap
     End Sub
 
     ''' <summary>
-    ''' Scales the window and its video frame from Vidcapsize, the window's 100% size, kept the
-    ''' first time it is zoomed.
+    ''' Scales the video frame from Vidcapsize, the frame's 100% size, kept the first time it is
+    ''' zoomed; the window (AutoSize, GrowAndShrink) follows the frame.
     ''' </summary>
     Private Sub ZoomVidcap(ByVal Factor As Double)
         Try
-            If Vidcapsize.IsEmpty Then Vidcapsize = Me.Size
-            Me.Size = New Size(CInt(Vidcapsize.Width * Factor), CInt(Vidcapsize.Height * Factor))
-            vidcapFrame.Size = Me.ClientSize
+            If Vidcapsize.IsEmpty Then Vidcapsize = vidcapFrame.Size
+            vidcapFrame.Size = New Size(CInt(Vidcapsize.Width * Factor), CInt(Vidcapsize.Height * Factor))
         Catch ex As Exception
 
         End Try

@@ -10,16 +10,11 @@ Public Module Ui
     Public Answer As Integer = 1
     Public Messages As New List(Of String)
 
-    Private ended As Boolean
-
-    ''' <summary>Starts the studio's thread; again after the studio exited (its forms start anew).</summary>
+    ''' <summary>Starts the studio's thread; its loop runs again after the studio exits (its forms start anew).</summary>
     Private Sub StartThread()
-        If uiThread IsNot Nothing AndAlso Not ended Then Return
-        If uiThread IsNot Nothing Then uiThread.Join()
-        ended = False
+        If uiThread IsNot Nothing Then Return
         Dim ready As New Threading.ManualResetEvent(False)
         uiThread = New Threading.Thread(Sub()
-                                            AddHandler Application.ApplicationExit, Sub() ended = True
                                             marshal = New Control()
                                             marshal.CreateControl()
                                             Dim handle = marshal.Handle
@@ -27,7 +22,9 @@ Public Module Ui
                                             AddHandler answerer.Tick, AddressOf AnswerBoxes
                                             answerer.Start()
                                             ready.Set()
-                                            Application.Run()
+                                            Do
+                                                Application.Run()
+                                            Loop
                                         End Sub)
         uiThread.SetApartmentState(Threading.ApartmentState.STA)
         uiThread.IsBackground = True
@@ -39,6 +36,13 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible Then Continue For
             Dim ok As String = Nothing, cancel As String = Nothing
+            If FileName IsNot Nothing AndAlso f.GetType().Namespace = "System.Windows.Forms" AndAlso f.AcceptButton IsNot Nothing Then
+                Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                If box IsNot Nothing Then box.Text = FileName
+                FileName = Nothing
+                f.AcceptButton.PerformClick()
+                Continue For
+            End If
             Select Case f.GetType().Name
                 Case "CustomMessage", "EndofStreamNotification" : ok = "MessageOK" : cancel = "MessageCancel"
                 Case "CustomMessageYesNo" : ok = "MessageYes" : cancel = "MessageNo"
@@ -51,6 +55,13 @@ Public Module Ui
             If button IsNot Nothing AndAlso button.Visible Then button.PerformClick()
         Next
     End Sub
+
+    ''' <summary>The path to give the next file or folder dialog the studio opens.</summary>
+    Public FileName As String
+
+    Private Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
 
     ''' <summary>Runs the action on the studio's thread and waits for it.</summary>
     Public Sub Run(action As Action)
