@@ -530,17 +530,20 @@ Namespace Microsoft.Expression.Encoder.Live
         End Sub
 
         ' Writes each archive (test picture and tone for the session's length) and waits for ffmpeg.
+        ' The studio may stop from two threads at once; the archive is written once.
         Public Sub StopEncoding()
-            If Not IsCapturing Then Return
-            _clock.Stop()
-            Try
-                For Each a In _archives
-                    Record(a, _clock.Elapsed.TotalSeconds, _commands)
-                Next
-            Finally
-                _IsCapturing = False
-                RaiseEvent Status(Me, New EncodeStatusEventArgs(EncodeStatus.Stopped))
-            End Try
+            SyncLock _archives
+                If Not IsCapturing Then Return
+                _clock.Stop()
+                Try
+                    For Each a In _archives
+                        Record(a, _clock.Elapsed.TotalSeconds, _commands)
+                    Next
+                Finally
+                    _IsCapturing = False
+                End Try
+            End SyncLock
+            RaiseEvent Status(Me, New EncodeStatusEventArgs(EncodeStatus.Stopped))
         End Sub
 
         Private Shared Sub Record(fileName As String, seconds As Double, commands As List(Of ScriptCommand))
