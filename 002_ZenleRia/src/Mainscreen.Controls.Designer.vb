@@ -1734,6 +1734,7 @@ Partial Class Mainscreen
         '
         Me.PowerPoint_File1.Location = New System.Drawing.Point(316, 52)
         Me.PowerPoint_File1.Name = "PowerPoint_File1"
+        Me.PowerPoint_File1.Pattern = "*.ppt;*.pptx"
         Me.PowerPoint_File1.Size = New System.Drawing.Size(316, 300)
         Me.PowerPoint_File1.TabIndex = 5
         '
