@@ -573,7 +573,7 @@ Module wavelevel
     Public FTPUpload As String
     Public FTPSite As String
     Public UploadLocalFilesLocation As String
-    Public SourcePlayerFiles As String
+    Public SourcePlayerFiles As String = "\player\"
     Public ZenleRiaSettingsPath As String = System.IO.Path.GetPathRoot(My.Application.Info.DirectoryPath) & "ZenleriaStudioSettings\"
 
 
@@ -901,7 +901,7 @@ Module wavelevel
     Public sIsRegistered As Int32
     Public XMLStoredRegistrationCode As String
     Public RegistrationUri As String
-    Public HardwareRegistrationStatus As String
+    Public HardwareRegistrationStatus As String = "NNNNNNN" ' One flag per hardware source in GenerateTheChallenge, Y when it was read
     Public StudioorProRegistrationCode As String
     Public ErrorLogArray(32767) As String
     Public ErrorLogIncrementer As Int32

@@ -6,6 +6,7 @@ Public Class StartupTests
         Return Ui.Run(Function()
                           Dim m = ZenleRia.My.MyProject.Forms.Mainscreen
                           If Not m.Visible Then m.Show()
+                          Session.Tabs(m).SelectTab("UserEntryTab")
                           Return m
                       End Function)
     End Function
