@@ -13,6 +13,7 @@ Public Module Session
     Public Function Start(m As Mainscreen, Optional live As Boolean = False) As String
         If Directory.Exists(Streams) Then Directory.Delete(Streams, True)
         Ui.Answer = 1
+        Ui.Messages.Clear()
         Ui.Run(Sub()
                    ZenleRia.settingsmanagement.SStreamFolder = Streams
                    m.UserName_tbox.Text = "tester" : m.WebcastFolder_tbox.Text = "probe"
@@ -21,7 +22,7 @@ Public Module Session
                    If live Then m.LiveWebcastYes_rb.PerformClick() Else m.LiveWebcastNo_rb.Checked = True
                    m.StartStreaming.PerformClick()
                End Sub)
-        Assert.Equal(1, CInt(ZenleRia.wavelevel.Isrecording))
+        Assert.True(ZenleRia.wavelevel.Isrecording = 1, "not recording: " & String.Join(" | ", Ui.Messages) & Ui.Run(Function() $" start={m.StartStreaming.Enabled} exit={m.ExitButton.Enabled} form={m.Enabled} vis={m.StartStreaming.Visible} can={m.StartStreaming.CanSelect} state={m.WindowState}"))
         Return ZenleRia.wavelevel.SubFolderPath.Replace("\", "/").TrimEnd("/"c) & "/"
     End Function
 

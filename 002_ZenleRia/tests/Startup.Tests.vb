@@ -2,13 +2,24 @@
 
 ''' <summary>S1 and S2: the studio starts as the program starts it, and exits.</summary>
 Public Class StartupTests
+    ''' <summary>The shown main window, as a user finds it between tasks: no session running, no other
+    ''' window open, the Settings tab in front.</summary>
     Public Shared Function Main() As Mainscreen
-        Return Ui.Run(Function()
-                          Dim m = ZenleRia.My.MyProject.Forms.Mainscreen
-                          If Not m.Visible Then m.Show()
-                          Session.Tabs(m).SelectTab("UserEntryTab")
-                          Return m
-                      End Function)
+        Dim m = Ui.Run(Function()
+                           Dim f = ZenleRia.My.MyProject.Forms.Mainscreen
+                           If Not f.Visible Then f.Show()
+                           Return f
+                       End Function)
+        If ZenleRia.wavelevel.Isrecording = 1 Then Session.Stop(m)
+        Ui.Run(Sub()
+                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot m AndAlso x.Visible AndAlso x.GetType().Assembly Is m.GetType().Assembly).ToList()
+                       f.Close()
+                   Next
+                   m.Enabled = True
+                   m.WindowState = FormWindowState.Normal
+                   Session.Tabs(m).SelectTab("UserEntryTab")
+               End Sub)
+        Return m
     End Function
 
     <Fact>
