@@ -396,12 +396,9 @@ Partial Public Class Mainscreen
 
     Private Sub GTrackBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GTrackBar1.ValueChanged
         Try
-            If wavelevel.ProfileFormat = "VIDEO" Then
+            If wavelevel.ProfileFormat = "VIDEO" Or wavelevel.ProfileFormat = "VDESKTOP" Then
                 ' The 0–100 slider maps to a 0–1 mix level, e.g. 75 gives 0.75. For VDESKTOP too the
                 ' microphone is on encoderjob (encoderdesktopjob only previews the camera).
-                expressionencoder.encoderjob.DeviceSources(0).SetAudioInputMixLevel(settingsmanagement.SAudioInputLine, Me.GTrackBar1.Value / 100)
-            End If
-            If wavelevel.ProfileFormat = "VDESKTOP" Then
                 expressionencoder.encoderjob.DeviceSources(0).SetAudioInputMixLevel(settingsmanagement.SAudioInputLine, Me.GTrackBar1.Value / 100)
             End If
         Catch exc As Exception

@@ -190,8 +190,8 @@ Partial Public Class Mainscreen
 
         '-----------------------------------------------------------------------------------------------------
         Try
-            Profiles_saveDialog.InitialDirectory = GetPathRoot(My.Application.Info.DirectoryPath) & "ZenleriaStudioSettings\profiles"
-            ProfileOpenDialog.InitialDirectory = GetPathRoot(My.Application.Info.DirectoryPath) & "ZenleriaStudioSettings\profiles"
+            Profiles_saveDialog.InitialDirectory = ZenleRiaSettingsPath & "profiles"
+            ProfileOpenDialog.InitialDirectory = ZenleRiaSettingsPath & "profiles"
         Catch ex As Exception
             ErrorHandler("LOD20")
         End Try

@@ -81,6 +81,15 @@ Module screencaptureprocessing
         If cl.Width > 0 And cl.Height > 0 Then g.CopyFromScreen(cl.Location, New Point(cl.X - rc.X, cl.Y - rc.Y), cl.Size)
     End Sub
 
+    ''' <summary>A new bitmap, the size of control c, holding what the screen shows over it.</summary>
+    Private Function ControlShot(ByVal c As Control) As Bitmap
+        Dim shot As New Bitmap(c.Width, c.Height)
+        Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(shot)
+            CopyControl(g, c)
+        End Using
+        Return shot
+    End Function
+
     ''' <summary>
     ''' Copies the chat view into ChatBrowserPic and pic, then writes the large slide, an optional
     ''' PNG and a thumbnail. The send button stays disabled if the save steps throw.
@@ -90,9 +99,7 @@ Module screencaptureprocessing
         srcGraphics = Mainscreen.ChatBrowser.CreateGraphics
         graphics = Mainscreen.ChatBrowserPic.CreateGraphics
         Try
-            Dim shot As New Bitmap(Mainscreen.ChatBrowser.Width, Mainscreen.ChatBrowser.Height)
-            graphics = Graphics.FromImage(shot)
-            CopyControl(graphics, Mainscreen.ChatBrowser)
+            Dim shot As Bitmap = ControlShot(Mainscreen.ChatBrowser)
             ' pic gets its own copy, so the two picture boxes do not share one image object.
             Mainscreen.ChatBrowserPic.Image = shot
             Mainscreen.pic.Image = New Bitmap(shot)
@@ -230,9 +237,7 @@ Module screencaptureprocessing
         srcGraphics = Mainscreen.pcbFrame.CreateGraphics
         graphics = Mainscreen.pcbFrame.CreateGraphics
         Try
-            Dim shot As New Bitmap(Mainscreen.pcbFrame.Width, Mainscreen.pcbFrame.Height)
-            graphics = Graphics.FromImage(shot)
-            CopyControl(graphics, Mainscreen.pcbFrame)
+            Dim shot As Bitmap = ControlShot(Mainscreen.pcbFrame)
             Mainscreen.pcbFrame.Image = shot
             Mainscreen.pic.Image = New Bitmap(shot)
             Mainscreen.pic.Refresh()
@@ -380,9 +385,7 @@ Module screencaptureprocessing
         srcGraphics = Mainscreen.WebBrowser1.CreateGraphics
         graphics = Mainscreen.BrowserPicBox.CreateGraphics
         Try
-            Dim shot As New Bitmap(Mainscreen.WebBrowser1.Width, Mainscreen.WebBrowser1.Height)
-            graphics = Graphics.FromImage(shot)
-            CopyControl(graphics, Mainscreen.WebBrowser1)
+            Dim shot As Bitmap = ControlShot(Mainscreen.WebBrowser1)
             Mainscreen.BrowserPicBox.Image = shot
             Mainscreen.pic.Image = New Bitmap(shot)
             Mainscreen.pic.Refresh()
@@ -1036,9 +1039,7 @@ Module screencaptureprocessing
             srcGraphics = Mainscreen.WebBrowser1.CreateGraphics
             graphics = Mainscreen.BrowserPicBox.CreateGraphics
             Try
-                Dim shot As New Bitmap(Mainscreen.WebBrowser1.Width, Mainscreen.WebBrowser1.Height)
-                graphics = Graphics.FromImage(shot)
-                CopyControl(graphics, Mainscreen.WebBrowser1)
+                Dim shot As Bitmap = ControlShot(Mainscreen.WebBrowser1)
                 Mainscreen.BrowserPicBox.Image = shot
                 My.Computer.Clipboard.Clear()
                 ' The clipboard gets its own copy, apart from the image shown in BrowserPicBox.

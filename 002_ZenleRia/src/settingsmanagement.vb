@@ -1101,7 +1101,7 @@ Module settingsmanagement
                             Select Case .Name
                                 Case "SBitmapWidth"
                                     Try
-                                        SBitmapWidth = xmlReader.ReadString : ImageWidth = SBitmapWidth
+                                        SBitmapWidth = xmlReader.ReadString
                                     Catch ex As Exception
                                         ErrorHandler("SLO6")
                                     End Try

@@ -584,7 +584,12 @@ Module wavelevel
     Public gr_dest As Graphics
     Public slideheight As Integer
     Public tempheight As Double
-    Public ImageWidth As Int16 = SBitmapWidth
+    ''' <summary>The slide width: the SBitmapWidth setting.</summary>
+    Public ReadOnly Property ImageWidth As Int16
+        Get
+            Return SBitmapWidth
+        End Get
+    End Property
     Public me_gr As Graphics
     Public bm_gr As Graphics
     Public bm_hdc As IntPtr
