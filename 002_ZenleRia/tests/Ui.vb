@@ -14,14 +14,21 @@ Public Module Ui
     Private Sub StartThread()
         If uiThread IsNot Nothing Then Return
         Dim ready As New Threading.ManualResetEvent(False)
+        Dim failure As Exception = Nothing
         uiThread = New Threading.Thread(Sub()
-                                            marshal = New Control()
-                                            marshal.CreateControl()
-                                            Dim handle = marshal.Handle
-                                            Dim answerer As New Timer With {.Interval = 200}
-                                            AddHandler answerer.Tick, AddressOf AnswerBoxes
-                                            answerer.Start()
-                                            ready.Set()
+                                            Try
+                                                marshal = New Control()
+                                                marshal.CreateControl()
+                                                Dim handle = marshal.Handle
+                                                Dim answerer As New Timer With {.Interval = 200}
+                                                AddHandler answerer.Tick, AddressOf AnswerBoxes
+                                                answerer.Start()
+                                            Catch ex As Exception
+                                                failure = ex
+                                                Return
+                                            Finally
+                                                ready.Set()
+                                            End Try
                                             Do
                                                 Application.Run()
                                             Loop
@@ -30,6 +37,7 @@ Public Module Ui
         uiThread.IsBackground = True
         uiThread.Start()
         ready.WaitOne()
+        If failure IsNot Nothing Then Throw New Exception("The studio's thread could not start: " & failure.ToString(), failure)
     End Sub
 
     Private Sub AnswerBoxes(sender As Object, e As EventArgs)
@@ -67,13 +75,17 @@ Public Module Ui
     Public Sub Run(action As Action)
         StartThread()
         Dim failure As Exception = Nothing
-        marshal.Invoke(Sub()
-                           Try
-                               action()
-                           Catch ex As Exception
-                               failure = ex
-                           End Try
-                       End Sub)
+        Dim done = marshal.BeginInvoke(Sub()
+                                           Try
+                                               action()
+                                           Catch ex As Exception
+                                               failure = ex
+                                           End Try
+                                       End Sub)
+        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then
+            Throw New TimeoutException("The studio's thread is held; open windows: " &
+                String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.GetType().Name & " """ & f.Text & """")))
+        End If
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
