@@ -22,7 +22,7 @@ Public Module Session
                    If live Then m.LiveWebcastYes_rb.PerformClick() Else m.LiveWebcastNo_rb.Checked = True
                    m.StartStreaming.PerformClick()
                End Sub)
-        Assert.True(ZenleRia.wavelevel.Isrecording = 1, "not recording: " & String.Join(" | ", Ui.Messages) & Ui.Run(Function() $" start={m.StartStreaming.Enabled} exit={m.ExitButton.Enabled} form={m.Enabled} vis={m.StartStreaming.Visible} can={m.StartStreaming.CanSelect} state={m.WindowState}"))
+        Assert.True(ZenleRia.wavelevel.Isrecording = 1, "not recording: " & String.Join(" | ", Ui.Messages))
         Return ZenleRia.wavelevel.SubFolderPath.Replace("\", "/").TrimEnd("/"c) & "/"
     End Function
 
