@@ -288,7 +288,7 @@ Partial Public Class Page
         End Try
 
         'this is the code to load the url that is in the caption to the next window.
-        If (e.Marker.Text.Contains("http://") Or e.Marker.Text.Contains("https://")) And (e.Marker.Type.ToString <> "CAPTION" And e.Marker.Type.ToString <> "caption") Then
+        If (e.Marker.Text.Contains("http://") Or e.Marker.Text.Contains("https://")) And (e.Marker.Type.ToString <> "CAPTION" Or e.Marker.Type.ToString <> "caption") Then
             ' There is no Exit Sub after opening the window. A marker whose text holds a URL still
             ' goes on to the slide or caption checks below.
             Try
