@@ -53,6 +53,7 @@ Partial Public Class Mainscreen
 
         Try
             My.Settings.sMixerLevel = GTrackBar1.Value 'Save the set gain level
+            My.Settings.Save()
         Catch ex As Exception
         End Try
 

@@ -45,13 +45,15 @@ Public Class ExitTests
         Dim m = StartupTests.Main()
         Dim logs = ZenleRia.wavelevel.ZenleRiaSettingsPath.Replace("\", "/") & "errorlogs"
         Dim before = Directory.GetFiles(logs).Length
+        ' The level must reach the disk: the next start reads it from there, not from this process's My.Settings.
+        File.Delete(Configuration.ConfigurationManager.OpenExeConfiguration(Configuration.ConfigurationUserLevel.PerUserRoamingAndLocal).FilePath)
         Ui.Run(Sub()
                    ZenleRia.errorhandling.ErrorHandler("TEST1")
                    ZenleRia.errorhandling.ErrorHandler("TEST2")
                    m.GTrackBar1.Value = 73
                    m.ExitButton.PerformClick()
                End Sub)
-        Assert.Equal(73, ZenleRia.My.MySettings.Default.sMixerLevel)
+        Assert.Equal(73, New ZenleRia.My.MySettings().sMixerLevel)
         Assert.True(Directory.GetFiles(logs).Length > before)
         Assert.False(Ui.Run(Function() m.Visible))
     End Sub
