@@ -386,9 +386,9 @@ Partial Public Class Page
                 Try
                     If deliverymode <> "live" Then
                         LoadThumbs()
-                        ' The flag is set here even when LoadThumbs added nothing, so a
-                        ' zero-thumbnail deck is not retried.
-                        hasloadedThumbs = 1
+                        ' The flag is set here only when the deck has thumbnails, so a
+                        ' zero count is retried on a later click.
+                        If totalthumbnails <> 0 Then hasloadedThumbs = 1
                     End If
                 Catch ex As Exception
 
