@@ -424,6 +424,9 @@ Partial Public Class Page
                     Me.Thumbnailstackpanel.Visibility = Windows.Visibility.Collapsed
                     Me.ThumbnailBorder.Visibility = Windows.Visibility.Collapsed
                     Me.ThumbnailScrollBar.Visibility = Windows.Visibility.Collapsed
+                    Me.ThumbnailsViewer.Visibility = Windows.Visibility.Collapsed
+                    Me.thumb_left_btn.Visibility = Windows.Visibility.Collapsed
+                    Me.thumb_right_btn.Visibility = Windows.Visibility.Collapsed
                 Catch ex As Exception
 
                 End Try
