@@ -663,6 +663,7 @@ Partial Public Class Page
                     ' starts at 256. Its width of 298 fits inside the 320 px video column.
                     Canvas.SetLeft(Caption, 18)
                     Canvas.SetTop(Caption, 256)
+                    Caption.MinWidth = 298
                     Caption.Width = 298
 
                 Catch ex As Exception
