@@ -194,6 +194,11 @@ Partial Public Class Page
                     Catch ex As Exception
                     End Try
 
+                    If Application.Current.Host.Content.ActualWidth > 1920 Then
+                        LargeScreenOffset = 50
+                    Else
+                        LargeScreenOffset = 0
+                    End If
                     Try
                         Try
                             ' The player and slides, with 10 between them, are centred as a pair,
@@ -220,10 +225,6 @@ Partial Public Class Page
                     Catch ex As Exception
                     End Try
 
-                    If Application.Current.Host.Content.ActualWidth > 1920 Then
-                        LargeScreenOffset = 50
-
-                    End If
                     Try
 
 
@@ -373,7 +374,7 @@ Partial Public Class Page
                     mediaplayer.Width = (Application.Current.Host.Content.ActualWidth - 100)
                     mediaplayer.Height = (Application.Current.Host.Content.ActualHeight - 100)
 
-                    mediaplayer.SetValue(Canvas.LeftProperty, (Application.Current.Host.Content.ActualWidth / 2) - (mplayer_stack.Width / 2))
+                    mediaplayer.SetValue(Canvas.LeftProperty, (Application.Current.Host.Content.ActualWidth / 2) - (mediaplayer.Width / 2))
 
                     mplayer_stack.Width = (Application.Current.Host.Content.ActualWidth - 100)
                     mplayer_stack.Height = (Application.Current.Host.Content.ActualHeight - 100)
@@ -405,7 +406,7 @@ Partial Public Class Page
                     mediaplayer.Width = (Application.Current.Host.Content.ActualWidth - 100)
                     mediaplayer.Height = (Application.Current.Host.Content.ActualHeight - 100)
 
-                    mediaplayer.SetValue(Canvas.LeftProperty, (Application.Current.Host.Content.ActualWidth / 2) - (mplayer_stack.Width / 2))
+                    mediaplayer.SetValue(Canvas.LeftProperty, (Application.Current.Host.Content.ActualWidth / 2) - (mediaplayer.Width / 2))
 
                     mplayer_stack.Width = (Application.Current.Host.Content.ActualWidth - 100)
                     mplayer_stack.Height = (Application.Current.Host.Content.ActualHeight - 100)
