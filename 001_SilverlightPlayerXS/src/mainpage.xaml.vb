@@ -58,13 +58,13 @@ Partial Public Class Page
             End If
             Try
 
-                ' Both branches step back by one while the ratio is 1.
+                ' Both branches step back by one while the ratio is 1, stopping at the first thumbnail.
                 If ThumbnailsViewer.SelectedIndex - thumbnailscrollratio > 0 Then
 
 
                     ThumbnailsViewer.SelectedIndex = ThumbnailsViewer.SelectedIndex - thumbnailscrollratio
                 Else
-                    ThumbnailsViewer.SelectedIndex = ThumbnailsViewer.SelectedIndex - 1
+                    ThumbnailsViewer.SelectedIndex = Math.Max(ThumbnailsViewer.SelectedIndex - 1, 0)
                 End If
 
             Catch ex As Exception
@@ -228,7 +228,7 @@ Partial Public Class Page
 
             If deliverymode = "live" Then
                 ' The videodesktop display mode leaves the slide image untouched.
-                If DisplayMode <> "videodesktop" And DisplayMode <> "videodesktop" Then
+                If thumbslidejumpoverride <> 1 And DisplayMode <> "videodesktop" And DisplayMode <> "videodesktop" Then
                     ' The selected index is used as-is into livethumbnailarray. An index outside
                     ' the array throws, the outer Catch swallows it, and the current slide stays.
                     slides.Source = New BitmapImage(New Uri(livethumbnailarray(ThumbnailsViewer.SelectedIndex).ToString, UriKind.Relative))
@@ -360,9 +360,6 @@ Partial Public Class Page
                 details_btn.Opacity = 0.0
                 details_btn.IsHitTestVisible = False
                 details_btn.Cursor = Cursors.None
-                help_btn.IsHitTestVisible = False
-                help_btn.Opacity = 0.0
-                help_btn.Cursor = Cursors.None
 
             End If
 
