@@ -35,5 +35,6 @@ Public Class AddMarker_Form
 
     Private Sub MarkerOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MarkerOK.Click
         FormResponse = 1
+        CloseAddMarkerBox()
     End Sub
 End Class
