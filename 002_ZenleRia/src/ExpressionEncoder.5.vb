@@ -170,6 +170,11 @@ Partial Module expressionencoder
 
         'Creates Connection to Device Attached to System
 
+        Try
+            If encoderexternaljob IsNot Nothing Then encoderexternaljob.Dispose()
+        Catch ex As Exception
+        End Try
+
         encoderexternaljob = New LiveJob
 
         Try
@@ -309,6 +314,12 @@ Partial Module expressionencoder
             ErrorHandler("PAN10")
         End Try
 
+
+        Try
+            encoderexternaljob.Dispose()
+        Catch ex As Exception
+            ErrorHandler("PAN30")
+        End Try
 
         Try
             ' After this the job is Nothing, so DeactivateExternalDevicePreview and the status
@@ -461,16 +472,18 @@ Partial Module expressionencoder
                 PushPubOutputFormat.PublishingPoint = PushPublink
             Catch ex As Exception
                 ErrorHandler("EXT52")
+            Finally
+                If PasswordPointer <> IntPtr.Zero Then System.Runtime.InteropServices.Marshal.ZeroFreeBSTR(PasswordPointer)
             End Try
 
-            ' Pre-connect failures are swallowed here. The firewall message below shows only for
-            ' errors outside the inner Try blocks.
+            ' Pre-connect failures are passed on to the firewall message below; the other inner
+            ' Try blocks report their own errors.
             Try
                 ' Precconnect Publishing point
 
                 encoderjob.PreConnectPublishingPoint()
             Catch ex As Exception
-
+                Throw
             End Try
 
         Catch ex As Exception
