@@ -134,6 +134,7 @@ Partial Module expressionencoder
                     ' When neither the profile nor any device changed, capture is left running
                     ' untouched.
                     If TempProfileFormat = ProfileFormat And AudioDeviceChanged = 0 And VideoDeviceChanged = 0 Then
+                        Mainscreen.StartStreaming.Enabled = True
                         Exit Sub
                     End If
                 Catch ex As Exception
