@@ -366,11 +366,11 @@ twentythirteen:
                 PrintLine(3, CStr(SEnableCustomStartSlide))
                 PrintLine(3, "</enablecustomstartslide>")
 
-                PrintLine(3, "<username>" & UserName_tbox.Text & "</username>")
-                PrintLine(3, "<title>" & WebcastTitle_tbox.Text & "</title>")
+                PrintLine(3, "<username>" & System.Security.SecurityElement.Escape(UserName_tbox.Text) & "</username>")
+                PrintLine(3, "<title>" & System.Security.SecurityElement.Escape(WebcastTitle_tbox.Text) & "</title>")
                 ' DateString gives the system date as mm-dd-yyyy.
                 PrintLine(3, "<date>" & DateString & "</date>")
-                PrintLine(3, "<presenter>" & PresenterName_tbox.Text & "</presenter>")
+                PrintLine(3, "<presenter>" & System.Security.SecurityElement.Escape(PresenterName_tbox.Text) & "</presenter>")
                 PrintLine(3, "<subfolder>" & SRemoteFolder & "</subfolder>")
                 PrintLine(3, "<folder>" & PresenterNameString & "</folder>")
 
@@ -449,8 +449,9 @@ twentythirteen:
         Catch ex As Exception
             ErrorHandler("PSA54")
         End Try
-        ' These chat-page copies are not inside a Try. An exception here ends the sub before
-        ' upload, mail, log and WebcastComplete.
+        ' These chat-page copies share one Try, so a failure here does not stop upload, mail,
+        ' log and WebcastComplete.
+        Try
         If wavelevel.RunAsServerDynamic = 1 And wavelevel.LiveWebcast = 0 Then
             If wavelevel.KeepLocalFile = 1 Then
                 If SChatType = "ASP" Then
@@ -468,6 +469,9 @@ twentythirteen:
                 End If
             End If
         End If
+        Catch ex As Exception
+            '
+        End Try
         'remove all slide thumbnails
         Try
             Dim foundFile As String
@@ -558,7 +562,7 @@ twentythirteen:
             If wavelevel.LiveWebcast = 1 And wavelevel.KeepRemoteFile = 1 Then
 
                 ' templink is set only here. In all other cases it keeps its earlier value, and
-                ' the e-mail and log steps below still read it.
+                ' the e-mail and log steps below read it only when the remote copy is kept.
                 wavelevel.templink = SWebRoot & UserName_tbox.Text & "/" & WebcastFolder_tbox.Text & "/" & wavelevel.FTPRemoteFolderPath & "/" & "zenleria.html"
                 Clipboard.Clear()
                 Clipboard.SetText(wavelevel.templink)
@@ -653,8 +657,8 @@ twentythirteenbravo:
         End Try
 
         Try
-            ' Mail is sent only for a live session whose local copy is kept. The body is templink.
-            If wavelevel.KeepLocalFile = 1 And wavelevel.LiveWebcast = 1 And SUseSMTP = 1 Then
+            ' Mail is sent only for a live session whose local and remote copies are kept. The body is templink.
+            If wavelevel.KeepLocalFile = 1 And wavelevel.KeepRemoteFile = 1 And wavelevel.LiveWebcast = 1 And SUseSMTP = 1 Then
 
 
                 Try
@@ -696,7 +700,7 @@ skipemail:
                         aryText(0) = "Username: " & UserName_tbox.Text & " " & Date.Today() & " " & TimeOfDay()
 
 
-                        If wavelevel.LiveWebcast = 1 Then
+                        If wavelevel.LiveWebcast = 1 And wavelevel.KeepRemoteFile = 1 Then
                             aryText(1) = "Server Link: " & wavelevel.templink
                         Else
                             aryText(1) = "Local Session Only"
@@ -730,8 +734,7 @@ skipemail:
         End Try
 
         Try
-            ' Runs after every earlier step whatever their results, unless the chat-page copies
-            ' above threw.
+            ' Runs after every earlier step whatever their results.
             WebcastComplete()
         Catch ex As Exception
             ErrorHandler("PSA90")
