@@ -108,22 +108,23 @@ StartOver:
             Try
                 SaveXMLSettingsUser()
             Catch ex As Exception
+                Throw
             End Try
         Catch ex As Exception
             ErrorHandler("USV5")
             FormResponse = -9999
             OpenMessageBox("Mainscreen", "", "The settings could not be saved. You may need to run under administrator privilages on this system.", 0, 1)
-            ' Seeded with -9999, so only a FormResponse of 1 ends this wait. A 0 keeps it
-            ' spinning.
-            While Not FormResponse = 1
+            ' Seeded with -9999, so only a FormResponse of 1 or 0 ends this wait.
+            While Not (FormResponse = 1 Or FormResponse = 0)
                 Me.Update()
                 Sleep(1)
             End While
+            Exit Sub
         End Try
         Try
             FormResponse = -9999
             OpenMessageBox("Mainscreen", "", "The updated settings have been saved. ", 0, 1)
-            While Not FormResponse = 1
+            While Not (FormResponse = 1 Or FormResponse = 0)
                 Me.Update()
                 Sleep(1)
             End While
@@ -286,7 +287,7 @@ StartOver:
                 [keyVal] = e.KeyChar
                 ' Check key code for ENTER
                 If e.KeyChar = Chr(13) Then
-                    If Browser_URLBox.Text.IndexOf("http") < 0 Then
+                    If Not (Browser_URLBox.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or Browser_URLBox.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
                         Browser_URLBox.Text = "http://" & Browser_URLBox.Text
                         WebUri = New Uri(Browser_URLBox.Text)
                         WebBrowser1.Url = WebUri
@@ -302,7 +303,7 @@ StartOver:
     Private Sub Browser_Go_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' Same URL rule as the Enter key in Browser_URLBox_KeyPress.
-            If Browser_URLBox.Text.IndexOf("http") < 0 Then
+            If Not (Browser_URLBox.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or Browser_URLBox.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
                 Browser_URLBox.Text = "http://" & Browser_URLBox.Text
                 WebUri = New Uri(Browser_URLBox.Text)
                 WebBrowser1.Url = WebUri
@@ -440,7 +441,9 @@ StartOver202:
             Try
                 ' Image.FromFile keeps the file open until the Image is disposed, so the previewed
                 ' file stays locked while shown.
+                Dim oldPic As Image = BrowsePic.Image
                 BrowsePic.Image = Image.FromFile(BrowsePicLocation)
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 ImageBrowser_SendFile_btn.Enabled = True
             Catch ex As Exception
                 ' Files that cannot be loaded as images cannot be sent with the button.
