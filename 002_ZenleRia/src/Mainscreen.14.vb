@@ -362,7 +362,7 @@ Partial Public Class Mainscreen
             ' A close from the title bar, Alt+F4 or the system menu goes through ExitButton_Click,
             ' so it takes the same path as the Exit button. While ExitButton is disabled the
             ' request is dropped and the form stays open.
-            If m.Msg = WM_SYSCOMMAND And _
+            If m.Msg = WM_SYSCOMMAND AndAlso _
                 m.WParam.ToInt32 = SC_CLOSE Then
                 Try
                     If ExitButton.Enabled = True Then
