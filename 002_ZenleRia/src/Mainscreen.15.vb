@@ -696,13 +696,25 @@ Partial Public Class Mainscreen
 
 
         Catch ex As Exception
-
+            ExternalDeviceSourceActivedOK = False
 
         End Try
 
+        ' The preview routine reports its own errors and returns; a source that did not activate
+        ' leaves the device inactive and the Activate button enabled.
+        If Not ExternalDeviceSourceActivedOK Then
+            FormResponse = 9999
+            OpenMessageBox("Mainscreen", "", "The external device could not be activated.", 0, 1)
+            Do Until FormResponse = 1 Or FormResponse = 0
+                Me.Update()
+                Sleep(1)
+            Loop
+            Exit Sub
+        End If
+
         Try
-            ' The flag is set even if enabling the preview threw, because that exception is
-            ' swallowed. Config_btn and the restart button check this flag.
+            ' The flag is set only once the preview has been enabled. Config_btn and the restart
+            ' button check this flag.
             ExternalCaptureDeviceisActivated = 1
 
         Catch ex As Exception
