@@ -193,10 +193,10 @@ Partial Public Class Mainscreen
         End Try
 
         Try
-            ' This check blocks reuse of the video device for every profile except AUDIO and
-            ' VDESKTOP. The snapshot button blocks it only for VIDEO and VDESKTOP.
+            ' This check blocks reuse of the video device for every profile except AUDIO.
+            ' The snapshot button blocks it only for VIDEO and VDESKTOP.
             If CaptureDevice1 = VideoDevice1 And ProfileFormat <> "AUDIO" Then
-                If CaptureDevice1 = VideoDevice1 And ProfileFormat <> "VDESKTOP" Then
+                If CaptureDevice1 = VideoDevice1 Then
                     FormResponse = 9999
                     OpenMessageBox("Mainscreen", "", "You cannot use the the same device for external capturing and as a video source.", MessageBoxButtons.OK, 1)
                     Do Until FormResponse = 1 Or FormResponse = 0
