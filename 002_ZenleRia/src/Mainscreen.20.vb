@@ -59,7 +59,7 @@ Partial Public Class Mainscreen
         Dim ErrorHandl As Exception
 
         Try
-            whiteboard.BackgroundImage = Clipboard.GetImage
+            If Clipboard.ContainsImage Then whiteboard.BackgroundImage = Clipboard.GetImage
         Catch ex As Exception
             ErrorHandl = ex
         End Try
@@ -91,7 +91,9 @@ Partial Public Class Mainscreen
             With WhiteBoard_FileOpenDialog
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     'Load image into the whiteboard background
+                    Dim oldBackground As System.Drawing.Image = whiteboard.BackgroundImage
                     whiteboard.BackgroundImage = System.Drawing.Image.FromFile(.FileName)
+                    If oldBackground IsNot Nothing Then oldBackground.Dispose()
                     Try
                     Catch ex1 As Exception
                         ErrorHandl2 = ex1
@@ -168,7 +170,9 @@ Partial Public Class Mainscreen
 
 
         Try
+            If g1 IsNot Nothing Then g1.Dispose()
             g1 = Graphics.FromImage(b)
+            If WhiteboardFillBrush IsNot Nothing Then WhiteboardFillBrush.Dispose()
             WhiteboardFillBrush = New SolidBrush(Color.White)
             ' Only a fixed 640 by 480 area from the origin is filled.
             g1.FillRectangle(WhiteboardFillBrush, New Rectangle(0, 0, 640, 480))
