@@ -42,6 +42,24 @@ Partial Public Class Mainscreen
     End Sub
 
     Private Sub ExitButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExitButton.Click
+        'These result in continued processing after the form "has closed"
+        Try
+            ' FormResponse is reset first so that a 1 left over from an earlier message box cannot
+            ' skip the wait. The loop body always leaves the handler, so the rest of shutdown runs
+            ' only if FormResponse is already 1 when checked. Nothing else in shutdown has run yet
+            ' at this point.
+            If (IsPreparingPodcast = True) Then
+                FormResponse = -9999
+                OpenMessageBox("Mainscreen", "", "Please wait until the podcast is generated before exiting ZenleRia Studio .", 0, 1)
+                Do Until (FormResponse = 1)
+                    Me.Update()
+                    Sleep(1)
+                    Exit Sub
+                Loop
+            End If
+        Catch ex As Exception
+        End Try
+
         Try
             ' The encoder status is removed before the gain is saved and before the job is
             ' disposed further down.
@@ -58,6 +76,9 @@ Partial Public Class Mainscreen
         End Try
 
         Try
+            If (WaveExControl2 IsNot Nothing AndAlso WaveExControl2.IsRecording = True) Then
+                WaveExControl2.RecordStop()
+            End If
             WaveExControl2 = New TAPIEx.WaveExNet.WaveExControl 'Shut down the Microphone gain control
         Catch ex As Exception
         End Try
@@ -76,24 +97,6 @@ Partial Public Class Mainscreen
         End Try
 
         Try
-        Catch ex As Exception
-        End Try
-
-        'These result in continued processing after the form "has closed"
-        Try
-            ' FormResponse is reset first so that a 1 left over from an earlier message box cannot
-            ' skip the wait. The loop body always leaves the handler, so the rest of shutdown runs
-            ' only if FormResponse is already 1 when checked. The gain save and encoder disposal
-            ' above have run either way.
-            If (IsPreparingPodcast = True) Then
-                FormResponse = -9999
-                OpenMessageBox("Mainscreen", "", "Please wait until the podcast is generated before exiting ZenleRia Studio .", 0, 1)
-                Do Until (FormResponse = 1)
-                    Me.Update()
-                    Sleep(1)
-                    Exit Sub
-                Loop
-            End If
         Catch ex As Exception
         End Try
 
