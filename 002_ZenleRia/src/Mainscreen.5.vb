@@ -502,21 +502,21 @@ Partial Public Class Mainscreen
             WMEProfileArray(16, 1) = "VDESKTOP"
             WMEProfileArray(16, 2) = "WMV"
             'audio desktop profiles
-            WMEProfileArray(16, 0) = "ADESKTOP-1mbit.xml"
-            WMEProfileArray(16, 1) = "ADESKTOP"
-            WMEProfileArray(16, 2) = "WMV"
-
-            WMEProfileArray(17, 0) = "ADESKTOP-500Kbps.xml"
+            WMEProfileArray(17, 0) = "ADESKTOP-1mbit.xml"
             WMEProfileArray(17, 1) = "ADESKTOP"
             WMEProfileArray(17, 2) = "WMV"
 
-            WMEProfileArray(18, 0) = "ADESKTOP-Custom-Preset-1.xml"
+            WMEProfileArray(18, 0) = "ADESKTOP-500Kbps.xml"
             WMEProfileArray(18, 1) = "ADESKTOP"
             WMEProfileArray(18, 2) = "WMV"
 
+            WMEProfileArray(19, 0) = "ADESKTOP-Custom-Preset-1.xml"
+            WMEProfileArray(19, 1) = "ADESKTOP"
+            WMEProfileArray(19, 2) = "WMV"
+
             'put the total # of profiles into  a variable
 
-            TotalProfiles = 18 'always one less than you think
+            TotalProfiles = 19 'always one less than you think
             Try
 
             Catch ex As Exception
@@ -533,8 +533,8 @@ Partial Public Class Mainscreen
             'insert the profiles into the dropdown lists etc.
 
             TargetAudienceDropList.SuspendLayout()
-            ' TotalProfiles is the last index, not the count. With 18 the loop inserts rows 0
-            ' through 18, which is nineteen items. Each row goes in at the position equal to its
+            ' TotalProfiles is the last index, not the count. With 19 the loop inserts rows 0
+            ' through 19, which is twenty items. Each row goes in at the position equal to its
             ' array index, and later code reads WMEProfileArray by SelectedIndex, so the dropdown
             ' order must stay the same as the array order.
             For i = 0 To TotalProfiles
@@ -671,6 +671,7 @@ FoundPreset:
             If ver = 1 Then
                 regKey.SetValue("SlideShowUseDirect3D", 0)
             End If
+            If regKey IsNot Nothing Then regKey.Close()
             regKey = Nothing
         Catch ex As Exception
 
@@ -695,6 +696,7 @@ FoundPreset:
             If ver = 1 Then
                 regKey.SetValue("SlideShowUseDirect3D", 0)
             End If
+            If regKey IsNot Nothing Then regKey.Close()
             regKey = Nothing
         Catch ex As Exception
 
@@ -1066,7 +1068,7 @@ FoundPreset:
                 CaptionWebBrowser.Top = 96
                 CaptionWebBrowser.Height = 480
                 Dim node As System.Uri
-                If sWebCaptionURL.Contains("http:") = False Then
+                If sWebCaptionURL.Contains("http:") = False And sWebCaptionURL.Contains("https:") = False Then
                     node = New System.Uri("http://" + sWebCaptionURL)
                     CaptionWebBrowser.Url = node
                     CaptionWebBrowser.Navigate(node)

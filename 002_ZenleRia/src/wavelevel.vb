@@ -821,7 +821,7 @@ Module wavelevel
     Public TempProfileFormat As String
     Public FileType As String
     Public previousprofile As Int32
-    Public WMEProfileArray(18, 2) As String
+    Public WMEProfileArray(19, 2) As String
     Public FoundPresetinSettings As Boolean
     Public TotalProfiles As Int32
     Public lEncTime As Long

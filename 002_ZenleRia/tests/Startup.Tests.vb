@@ -30,7 +30,7 @@ Public Class StartupTests
                    Dim tabs = CType(m.Controls.Find("Mainscreen_tabcontrol", True)(0), TabControl).TabPages.Cast(Of TabPage).Select(Function(t) t.Name).ToList()
                    Assert.Equal({"UserEntryTab", "PowerPointViewerTab", "ImageBrowserTab", "WebBrowserTab", "ExternalCaptureTab",
                                  "WhiteboardTab", "CaptionerTab", "PreviewTab", "ChatTab"}, tabs)
-                   Assert.Equal(19, m.TargetAudienceDropList.Items.Count)
+                   Assert.Equal(20, m.TargetAudienceDropList.Items.Count)
                    Assert.Equal("VIDEO-90Kbps.xml", m.TargetAudienceDropList.Text)
                    Assert.Contains("Screen Capture Source", m.cboVideoSource1.Items.Cast(Of Object).Select(Function(i) i.ToString()))
                    Assert.NotEmpty(m.cboAudioSource1.Items)
