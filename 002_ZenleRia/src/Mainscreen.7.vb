@@ -652,6 +652,14 @@ EndTryRunAsServer:
                 UserName_tbox.Text = Replace(UserName_tbox.Text, Temp, "_")
             Next i
 
+            If Len(WebcastTitle_tbox.Text) = 0 Or Len(WebcastFolder_tbox.Text) = 0 Then
+                Mainscreen_tabcontrol.SelectTab("UserEntryTab")
+                pic.Image = ImageList1.Images.Item(8)
+                If Len(WebcastTitle_tbox.Text) = 0 Then WebcastTitle_tbox.BackColor = Color.Beige
+                If Len(WebcastFolder_tbox.Text) = 0 Then WebcastFolder_tbox.BackColor = Color.Beige
+                Exit Sub
+            End If
+
 
         Catch ex As Exception
 
