@@ -435,8 +435,8 @@ Partial Public Class Mainscreen
                     PrintLine(3, "<REPEAT COUNT=""1"">")
                     PrintLine(3, "<ref href=""connectingtowebcast.gif"" />")
                     PrintLine(3, "</REPEAT>")
-                    PrintLine(3, "</REPEAT>")
                     PrintLine(3, "</ENTRY>")
+                    PrintLine(3, "</REPEAT>")
 
                     PrintLine(3, "")
                     PrintLine(3, "</ASX>")
@@ -1016,9 +1016,9 @@ Partial Public Class Mainscreen
                 PrintLine(3, "</profileformat>")
                 PrintLine(3, "<thumbnailname>")
 
-                ' SlidesPostfix is only rebuilt further down, so this element carries the value
-                ' SlidesPostfix held on entry. The user-folder webcast.xml written later gets the
-                ' rebuilt value.
+                ' SlidesPostfix is built here from the final session name, as it is again further
+                ' down, so this file and the user-folder webcast.xml carry the same value.
+                wavelevel.SlidesPostfix = "=" & settingsmanagement.SRemoteFolder & "=" & wavelevel.PresenterNameString & "="
                 PrintLine(3, "" & wavelevel.SlidesPostfix & "")
                 PrintLine(3, "</thumbnailname>")
 
@@ -1051,13 +1051,13 @@ Partial Public Class Mainscreen
                 PrintLine(3, "</enablecustomstartslide>")
 
                 'remeber as usernames are change, this logic needs to change to be dynamic.
-                PrintLine(3, "<username>" & UserName_tbox.Text & "</username>")
-                PrintLine(3, "<title>" & WebcastTitle_tbox.Text & "</title>")
+                PrintLine(3, "<username>" & System.Security.SecurityElement.Escape(UserName_tbox.Text) & "</username>")
+                PrintLine(3, "<title>" & System.Security.SecurityElement.Escape(WebcastTitle_tbox.Text) & "</title>")
                 PrintLine(3, "<date>" & DateAndTime.DateString & "</date>")
-                PrintLine(3, "<presenter>" & PresenterName_tbox.Text & "</presenter>")
+                PrintLine(3, "<presenter>" & System.Security.SecurityElement.Escape(PresenterName_tbox.Text) & "</presenter>")
                 PrintLine(3, "<subfolder>" & settingsmanagement.SRemoteFolder & "</subfolder>")
                 PrintLine(3, "<folder>" & wavelevel.PresenterNameString & "</folder>")
-                PrintLine(3, "<email>" & EmailAddress_tbox.Text & "</email>")
+                PrintLine(3, "<email>" & System.Security.SecurityElement.Escape(EmailAddress_tbox.Text) & "</email>")
                 PrintLine(3, "<password>")
                 PrintLine(3, "" & wavelevel.silverlightplayerpassword & "")
                 PrintLine(3, "</password>")
@@ -1093,13 +1093,12 @@ Partial Public Class Mainscreen
                     Dim di As New IO.DirectoryInfo(wavelevel.AppPathy & "\customfiles\")
                     Dim aryFi As IO.FileInfo() = di.GetFiles("*.*")
                     Dim fi As IO.FileInfo
-                    ' File.Copy without the overwrite argument throws when the target exists, and
-                    ' the catch sits outside the loop. So the first custom file whose name is
-                    ' already in the session folder stops the copy of every file after it. A
-                    ' missing customfiles folder makes GetFiles throw and skips the whole step.
+                    ' A custom file replaces a file of the same name already in the session folder,
+                    ' such as a player file or a splash image copied above. A missing customfiles
+                    ' folder makes GetFiles throw and skips the whole step.
                     For Each fi In aryFi
                         'if a custom file, copy into the presentation files directory
-                        System.IO.File.Copy(wavelevel.AppPathy & "\customfiles\" & fi.Name, wavelevel.SubFolderPath & "\" & fi.Name)
+                        System.IO.File.Copy(wavelevel.AppPathy & "\customfiles\" & fi.Name, wavelevel.SubFolderPath & "\" & fi.Name, True)
                     Next
                 Catch ex As Exception
 
@@ -1322,13 +1321,13 @@ Partial Public Class Mainscreen
                     PrintLine(3, "</enablecustomstartslide>")
 
                     'remeber as usernames are change, this logic needs to change to be dynamic.
-                    PrintLine(3, "<username>" & UserName_tbox.Text & "</username>")
-                    PrintLine(3, "<title>" & WebcastTitle_tbox.Text & "</title>")
+                    PrintLine(3, "<username>" & System.Security.SecurityElement.Escape(UserName_tbox.Text) & "</username>")
+                    PrintLine(3, "<title>" & System.Security.SecurityElement.Escape(WebcastTitle_tbox.Text) & "</title>")
                     PrintLine(3, "<date>" & DateAndTime.DateString & "</date>")
-                    PrintLine(3, "<presenter>" & PresenterName_tbox.Text & "</presenter>")
+                    PrintLine(3, "<presenter>" & System.Security.SecurityElement.Escape(PresenterName_tbox.Text) & "</presenter>")
                     PrintLine(3, "<subfolder>" & settingsmanagement.SRemoteFolder & "</subfolder>")
                     PrintLine(3, "<folder>" & wavelevel.PresenterNameString & "</folder>")
-                    PrintLine(3, "<email>" & EmailAddress_tbox.Text & "</email>")
+                    PrintLine(3, "<email>" & System.Security.SecurityElement.Escape(EmailAddress_tbox.Text) & "</email>")
                     PrintLine(3, "<password>")
                     PrintLine(3, "" & wavelevel.silverlightplayerpassword & "")
                     PrintLine(3, "</password>")
