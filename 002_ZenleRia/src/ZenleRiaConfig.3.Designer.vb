@@ -1404,11 +1404,11 @@ Partial Class ZenleRiaConfig
         '
         'OpenConfiguration
         '
-        Me.OpenConfiguration.Filter = "*.cfg |"
+        Me.OpenConfiguration.Filter = "*.cfg |*.cfg"
         '
         'BackupConfiguration
         '
-        Me.BackupConfiguration.Filter = "Config File (*.cfg) |"
+        Me.BackupConfiguration.Filter = "Config File (*.cfg) |*.cfg"
         '
         'Ftp
         '
