@@ -141,7 +141,8 @@ Private Sub EnableSingleUser_btn_Click(ByVal sender As System.Object, ByVal e As
         Me.Update()
 
     Catch ex As Exception
-
+        MsgBox(ex.Message)
+        Exit Sub
     End Try
 
     Try
@@ -169,7 +170,9 @@ Private Sub multiusermode_btn_Click(ByVal sender As System.Object, ByVal e As Sy
         FileOpen(3, AppPathy & "multiuser.xml", OpenMode.Output)
         FileClose(3)
         Me.Update()
-    Catch
+    Catch ex As Exception
+        MsgBox(ex.Message)
+        Exit Sub
     End Try
 
     Try
@@ -322,6 +325,7 @@ Private Sub CopySettings_btn_Click(ByVal sender As System.Object, ByVal e As Sys
                 System.IO.File.Copy(AppPathy & "registration.xml", StreamFolderDialog.SelectedPath & "\registration.xml", True)
             Catch ex As Exception
                 ErrorHandler("SETR1")
+                Exit Sub
             End Try
 
             FormResponse = -9999
