@@ -281,6 +281,7 @@ Partial Module expressionencoder
 							
 							Try
 								Dim pointer As IntPtr = System.Runtime.InteropServices.Marshal.SecureStringToBSTR(expressionencoder.SWMSSecurePassword)
+								System.Runtime.InteropServices.Marshal.ZeroFreeBSTR(pointer)
 								RunCodeStats("ESS60")
 								expressionencoder.PushPublink = New Uri(UrlforPush)
 								Try
@@ -391,6 +392,7 @@ Partial Module expressionencoder
 				' WebcastComplete closes the session.
 				wavelevel.HasRunEncoder = 0
 				Call Mainscreen.WebcastComplete()
+				Exit Sub
 			End Try
 			
 			'Notes down when the job started for heartbeat
@@ -467,7 +469,7 @@ Partial Module expressionencoder
 			Return expressionencoder._Realm
 		End Get
 		Friend Set(ByVal value As String)
-			expressionencoder._Realm = SWMSRealm
+			expressionencoder._Realm = value
 		End Set
 	End Property
 	
@@ -476,7 +478,7 @@ Partial Module expressionencoder
 			Return expressionencoder._Password
 		End Get
 		Friend Set(ByVal value As System.Security.SecureString)
-			expressionencoder._Password = expressionencoder.SWMSSecurePassword
+			expressionencoder._Password = value
 		End Set
 	End Property
 	
@@ -485,7 +487,7 @@ Partial Module expressionencoder
 			Return expressionencoder._Username
 		End Get
 		Friend Set(ByVal value As String)
-			expressionencoder._Username = SWMSUsername
+			expressionencoder._Username = value
 		End Set
 	End Property	
 End Module
