@@ -76,8 +76,8 @@ Partial Module expressionencoder
         Try
             Try
                 RunCodeStats("ESD30")
-                ' Each of these three loops walks the whole picker. With no match, the
-                ' selection is left on the last item. A later loop's match, or its last item,
+                ' Each of these three loops walks the whole picker. With no match in the first
+                ' loop, the selection is left on the last item. A later loop's match
                 ' replaces whatever an earlier loop chose.
                 For TempDevice = 0 To Mainscreen.cboVideoSource1.Items.Count - 1
 
@@ -93,8 +93,10 @@ Partial Module expressionencoder
             Try
                 RunCodeStats("ESD40")
                 For TempDevice = 0 To Mainscreen.cboVideoSource1.Items.Count - 1
-                    Mainscreen.cboVideoSource1.SelectedIndex = TempDevice
-                    If CStr(Mainscreen.cboVideoSource1.SelectedItem) = "1394 Desktop Video Camera" Then Exit For
+                    If CStr(Mainscreen.cboVideoSource1.Items(TempDevice)) = "1394 Desktop Video Camera" Then
+                        Mainscreen.cboVideoSource1.SelectedIndex = TempDevice
+                        Exit For
+                    End If
 
                 Next
             Catch ex As Exception
@@ -102,8 +104,10 @@ Partial Module expressionencoder
             End Try
             Try
                 For TempDevice = 0 To Mainscreen.cboVideoSource1.Items.Count - 1
-                    Mainscreen.cboVideoSource1.SelectedIndex = TempDevice
-                    If CStr(Mainscreen.cboVideoSource1.SelectedItem) = "Osprey-300 Analog Video Device 1" Then Exit For
+                    If CStr(Mainscreen.cboVideoSource1.Items(TempDevice)) = "Osprey-300 Analog Video Device 1" Then
+                        Mainscreen.cboVideoSource1.SelectedIndex = TempDevice
+                        Exit For
+                    End If
 
                 Next
             Catch ex As Exception
@@ -140,10 +144,9 @@ Partial Module expressionencoder
                     RunCodeStats("ESD50")
                     For TempDevice = 0 To Mainscreen.cboVideoSource1.Items.Count - 1
 
-                        Mainscreen.cboVideoSource1.SelectedIndex = TempDevice
                         ' Runs whether or not a camera default was found above. A saved video
                         ' device, when present, takes the final selection.
-                        If CStr(Mainscreen.cboVideoSource1.SelectedItem) = SVideoDevice Then
+                        If CStr(Mainscreen.cboVideoSource1.Items(TempDevice)) = SVideoDevice Then
                             Mainscreen.cboVideoSource1.SelectedIndex = TempDevice
                             FoundSavedVideoDevice = 1
                             Exit For
