@@ -24,9 +24,10 @@ Partial Module expressionencoder
         End Try
         'CHECKS FOR PROFILE FORMAT AND STATS THE EXPRESSION ENCODER HAS RUN
         Try
-            ' On the first call livesrc is Nothing, so IsActive throws and the empty Catch
-            ' swallows it; the desktop source below behaves the same way.
-            If livesrc.IsActive Then
+            ' On the first call livesrc is Nothing, so nothing is removed here; the desktop source
+            ' below is checked with IsActive, which throws on Nothing and the empty Catch swallows it.
+            ' A source whose activation failed is removed as well.
+            If livesrc IsNot Nothing Then
                 encoderjob.RemoveDeviceSource(livesrc)
             End If
         Catch ex2 As Exception
@@ -340,7 +341,8 @@ Partial Module expressionencoder
             'WINDOWHANDLE IS USED TO DISPLAY WHERE THE SOURCE FEED SHOULD BE DISPLAYED
             Try
                 If DeviceSourceActivedOK = True Then
-                    ' Each successful call adds this handler again.
+                    ' The handler is removed first so that it is subscribed only once.
+                    RemoveHandler expressionencoder.encoderjob.Status, AddressOf EncoderJobStatus
                     AddHandler expressionencoder.encoderjob.Status, AddressOf EncoderJobStatus
                 End If
             Catch ex As Exception
