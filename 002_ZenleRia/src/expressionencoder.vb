@@ -161,7 +161,7 @@ Partial Module expressionencoder 'Module code for expression encoder including t
 
     End Function
     ''' <summary>
-    ''' A failure is swallowed, so jobs created before the failing one are kept and the rest keep
+    ''' A failure is logged, so jobs created before the failing one are kept and the rest keep
     ''' their previous values.
     ''' </summary>
     Public Sub InitializeEncoders()
@@ -170,7 +170,7 @@ Partial Module expressionencoder 'Module code for expression encoder including t
             encoderdesktopjob = New LiveJob
             encoderexternaljob = New LiveJob
         Catch ex As Exception
-
+            ErrorHandler("EIE01")
         End Try
     End Sub
 
