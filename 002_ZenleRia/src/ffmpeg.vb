@@ -138,7 +138,7 @@ Module ffmpeg
         End Try
 
         Try
-            File.Delete(ffmpegw.OutputPath & "stream_002.mp3")
+            File.Delete(ffmpegw.OutputPath & "stream_001.mp3")
         Catch ex As Exception
 
         End Try
@@ -309,11 +309,12 @@ Module ffmpeg
                 podjob.Encode()
             End If
         Catch ex As Exception
-
+            errorhandling.ErrorHandler("CPE06")
         End Try
 
         Try
             If Not ExpressionIsPro Then
+                Dim faststartOk As Boolean = False
                 Try
                     Dim psi As New ProcessStartInfo()
                     psi.FileName = AppPathy & "\ffmpeg\qt-faststart.exe"
@@ -324,6 +325,7 @@ Module ffmpeg
                     Dim procs As Process = Process.Start(psi)
                     ' The process must finish before its input, stream_002.mp4, is deleted below.
                     procs.WaitForExit()
+                    faststartOk = (procs.ExitCode = 0)
                     procs.Close()
                 Catch ex As Exception
                     errorhandling.ErrorHandler("CPD06")
@@ -338,7 +340,9 @@ Module ffmpeg
 
 
                 Try
-                    File.Delete(ffmpegw.OutputPath & "stream_002.mp4")
+                    If faststartOk Then
+                        File.Delete(ffmpegw.OutputPath & "stream_002.mp4")
+                    End If
                 Catch ex As Exception
                     errorhandling.ErrorHandler("CPD08")
                 End Try
