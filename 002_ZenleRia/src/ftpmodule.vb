@@ -47,12 +47,12 @@ Module ftpmodule
     ''' <summary>
     ''' Every On callback finishes one queued operation by calling its End method, and End rethrows
     ''' a failure of that operation. The empty Catch discards that failure, so the user hears of a
-    ''' server error only through the Error event. ftpState is shared by all callbacks on all
-    ''' connections and holds whichever connection completed last.
+    ''' server error only through the Error event. Each callback takes its connection from its
+    ''' own IAsyncResult.
     ''' </summary>
     Private Sub OnUploadMultiple(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndUploadMultiple(ar) ' this returns number of files transferred
         Catch ex As Exception
 
@@ -61,7 +61,7 @@ Module ftpmodule
 
     Private Sub OnDownloadFile(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndDownloadFile(ar) ' this returns bytes read
         Catch ex As Exception
 
@@ -70,7 +70,7 @@ Module ftpmodule
 
     Private Sub OnChangeWorkingDirectory(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndChangeWorkingDirectory(ar) ' this returns the working directory
 
         Catch ex As Exception
@@ -79,7 +79,7 @@ Module ftpmodule
     End Sub
     Private Sub OnDeleteMultipleFiles(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndDeleteMultipleFiles(ar) ' this returns number of files deleted
         Catch ex As Exception
 
@@ -87,7 +87,7 @@ Module ftpmodule
     End Sub
     Private Sub OnDeleteDirectory(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndDeleteDirectory(ar) ' this returns success/failure
 
         Catch ex As Exception
@@ -96,7 +96,7 @@ Module ftpmodule
     End Sub
     Private Sub OnDeleteDirectoryTree(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndDeleteDirectoryTree(ar) ' this returns success/failure
 
         Catch ex As Exception
@@ -107,7 +107,7 @@ Module ftpmodule
 
     Private Sub OnConnect(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndConnect(ar) ' this returns success/failure 
         Catch ex As Exception
 
@@ -115,7 +115,7 @@ Module ftpmodule
     End Sub
     Private Sub OnUploadBitmap(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndUploadFile(ar)
             If ar.IsCompleted.ToString = "False" Then
                 Exit Sub
@@ -129,7 +129,7 @@ Module ftpmodule
     End Sub
     Private Sub OnUpload(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndUploadFile(ar) ' this returns size of uploaded file
 
         Catch ex As Exception
@@ -138,7 +138,7 @@ Module ftpmodule
     End Sub
     Private Sub OnChangeDirectoryUp(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndChangeWorkingDirectoryUp(ar) ' this returns the working directory
         Catch ex As Exception
 
@@ -306,7 +306,7 @@ Module ftpmodule
 
     Private Sub OnClose(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndClose(ar) ' this returns success/failure
         Catch ex As Exception
 
@@ -314,7 +314,7 @@ Module ftpmodule
     End Sub
     Private Sub OnCreateDirectory(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndCreateDirectory(ar) ' this returns success/failure 
         Catch ex As Exception
 
@@ -322,7 +322,7 @@ Module ftpmodule
     End Sub
     Private Sub OnDeleteFile(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndDeleteFile(ar) ' this returns success/failure
         Catch ex As Exception
 
@@ -330,7 +330,7 @@ Module ftpmodule
     End Sub
     Private Sub OnFileExists(ByVal ar As IAsyncResult)
         Try
-            ftpState = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
+            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
             ftpState.EndExists(ar) ' this returns true if estension exists/false does not
         Catch ex As Exception
 
@@ -2172,6 +2172,9 @@ ByVal e As FTPConnectionEventArgs) Handles UploadPostFiles.Closed
         Try
 
 
+            manftpUserName = ""
+            manftpsubfolder = ""
+            manftpfolder = ""
             mySigBlock3 = New XmlDocument
             ' With no resolver, DTDs and external entities referenced by webcast.xml are not
             ' fetched.
@@ -2181,10 +2184,11 @@ ByVal e As FTPConnectionEventArgs) Handles UploadPostFiles.Closed
             myXmlNodeReader3 = New XmlNodeReader(myNode3)
 
 
-            ' An element missing from settings leaves manftpUserName, manftpsubfolder,
-            ' manftpfolder or manftpemail holding whatever it held before, which can be a value
-            ' from an earlier upload. A file without a settings element makes the reader fail. The
-            ' Catch below then reports UMU18 and the upload goes on with those older values.
+            ' An element missing from settings leaves manftpemail holding whatever it held
+            ' before, which can be a value from an earlier upload. manftpUserName, manftpsubfolder
+            ' and manftpfolder are cleared above, so a missing one stays empty. A file without a
+            ' settings element makes the reader fail. The Catch below then reports UMU18, and
+            ' with no user or folder the upload stops there.
             While myXmlNodeReader3.Read
 
                 If myXmlNodeReader3.NodeType = XmlNodeType.Element Then
@@ -2253,10 +2257,23 @@ ByVal e As FTPConnectionEventArgs) Handles UploadPostFiles.Closed
 
         End Try
 
+        If manftpUserName = "" Or manftpfolder = "" Then
+            Try
+                Mainscreen.Status_txt.Text = "Ready"
+                Mainscreen.UploadProgressBar.Value = 0
+                Mainscreen.UploadWebcastManual_btn.Enabled = True
+                Mainscreen.StartStreaming.Enabled = True
+                Mainscreen.ExitButton.Enabled = True
+            Catch ex As Exception
+            End Try
+            ManualUpload = Nothing
+            Exit Sub
+        End If
+
         Try
 
             ' The account preparation runs on its own connection and nothing waits for it.
-            ' ManualUpload below changes into manftpUserName without creating it.
+            ' ManualUpload below also creates manftpUserName itself before changing into it.
             If SUseFTPDelivery = 1 Then
                 ftpCreateServerAccount(manftpUserName)
             End If
@@ -2320,6 +2337,9 @@ ByVal e As FTPConnectionEventArgs) Handles UploadPostFiles.Closed
 
 
             FTPErrorCode = 2
+            If SUseFTPDelivery = 1 Then
+                ManualUpload.BeginCreateDirectory(manftpUserName, New AsyncCallback(AddressOf OnCreateDirectory), ManualUpload)
+            End If
             ManualUpload.BeginChangeWorkingDirectory(manftpUserName, New AsyncCallback(AddressOf OnChangeWorkingDirectory), ManualUpload)
         Catch ex As Exception
             ErrorHandler("UMU36")
