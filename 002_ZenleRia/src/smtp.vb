@@ -21,8 +21,8 @@ Module smtp
             ' Send gives up after 5000 ms, which is 5 seconds.
             SMTPServer.Timeout = 5000
             Try
-                ' A malformed address is swallowed here, and the Send below then fails and is
-                ' reported as SMCK3.
+                ' A malformed address, or any other setup failure, is reported here as SMCK4
+                ' and nothing is sent.
                 SMTPMsg.From = New System.Net.Mail.MailAddress(SMTPFrom.ToString)
                 SMTPMsg.To.Add(New System.Net.Mail.MailAddress(SMTPTo.ToString))
                 SMTPMsg.IsBodyHtml = False
@@ -42,7 +42,10 @@ Module smtp
                 End If
 
             Catch ex As Exception
-
+                SMTPMsg.Dispose()
+                SMTPServer.Dispose()
+                ErrorHandler("SMCK4")
+                Exit Sub
             End Try
 
             Try
@@ -75,6 +78,8 @@ Module smtp
                     FormResponse = 9999
                     OpenMessageBox("Configure", "", "The SMTP test was succesful.", 0, 1)
 
+                    SMTPMsg.Dispose()
+                    SMTPServer.Dispose()
                     Exit Sub
                 End If
 
@@ -84,6 +89,7 @@ Module smtp
             End Try
 
             Try
+                SMTPMsg.Dispose()
                 SMTPServer.Dispose()
             Catch ex As Exception
 
