@@ -86,6 +86,7 @@ Module wavelevel
 
                     ' Positions are set after Show, so the dialog may appear briefly at its
                     ' previous location before it moves.
+                    AddMarker_Form.Visible = False
                     AddMarker_Form.Show(Mainscreen)
 
                     AddMarker_Form.Left = Mainscreen.Left + 10
@@ -183,6 +184,7 @@ Module wavelevel
             Else
                 CustomMessage.MessageOK.Visible = False
             End If
+            CustomMessage.Visible = False
 
 
             Select Case Formname
