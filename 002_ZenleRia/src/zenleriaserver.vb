@@ -30,8 +30,9 @@ Module zenleriaserver
                 ' Refresh paints the status text before the blocking web service call below.
                 Mainscreen.StreamingStatus.Text = "Creating PUSH Session"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
-                    Dim myWebService = New ServiceReference1.WebService1SoapClient
+                    myWebService = New ServiceReference1.WebService1SoapClient
                     ' New Uri throws on a malformed SZenleRiaServiceAddress, which lands in the
                     ' catch like a failed call.
                     ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
@@ -43,14 +44,16 @@ Module zenleriaserver
                     myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
                     myWebService.Close()
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSCP")
                 End Try
             Case "CreateArchivePull"
                 Mainscreen.StreamingStatus.Text = "Creating PULL Session"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
-                    Dim myWebService = New ServiceReference1.WebService1SoapClient
+                    myWebService = New ServiceReference1.WebService1SoapClient
                     ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
                     myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
                     myWebService.Open()
@@ -59,6 +62,7 @@ Module zenleriaserver
                     myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
                     myWebService.Close()
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSCL")
                 End Try
@@ -66,8 +70,9 @@ Module zenleriaserver
             Case "RemoveFromServer"
                 Mainscreen.StreamingStatus.Text = "Removing from Server"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
-                    Dim myWebService = New ServiceReference1.WebService1SoapClient
+                    myWebService = New ServiceReference1.WebService1SoapClient
                     ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
                     myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
                     myWebService.Open()
@@ -76,6 +81,7 @@ Module zenleriaserver
                     myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
                     myWebService.Close()
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSRS")
                 End Try
@@ -83,8 +89,9 @@ Module zenleriaserver
             Case "StopArchiving"
                 Mainscreen.StreamingStatus.Text = "Stopping Archive"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
-                    Dim myWebService = New ServiceReference1.WebService1SoapClient
+                    myWebService = New ServiceReference1.WebService1SoapClient
                     ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
                     myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
                     myWebService.Open()
@@ -93,6 +100,7 @@ Module zenleriaserver
                     myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
                     myWebService.Close()
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSSA")
                 End Try
@@ -100,8 +108,9 @@ Module zenleriaserver
             Case "Enotify", "ManualUploadEnotify"
                 Mainscreen.StreamingStatus.Text = "Notifying by Email"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
-                    Dim myWebService = New ServiceReference1.WebService1SoapClient
+                    myWebService = New ServiceReference1.WebService1SoapClient
                     ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
                     myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
                     myWebService.Open()
@@ -109,6 +118,7 @@ Module zenleriaserver
                     myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
                     myWebService.Close()
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSPS")
                 End Try
@@ -116,8 +126,9 @@ Module zenleriaserver
             Case "CreateMarkers"
                 Mainscreen.StreamingStatus.Text = "Creating Markers"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
-                    Dim myWebService = New ServiceReference1.WebService1SoapClient
+                    myWebService = New ServiceReference1.WebService1SoapClient
                     ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
                     myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
                     myWebService.Open()
@@ -127,6 +138,7 @@ Module zenleriaserver
                     myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
                     myWebService.Close()
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSMA")
                 End Try
@@ -134,11 +146,12 @@ Module zenleriaserver
             Case "Podcast"
                 Mainscreen.StreamingStatus.Text = "Creating Podcast"
                 Mainscreen.StreamingStatus.Refresh()
+                Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
                 Try
                     ' When CreatePodcastonServer is False nothing is sent, though the status still
                     ' reads Creating Podcast.
                     If CreatePodcastonServer = True Then
-                        Dim myWebService = New ServiceReference1.WebService1SoapClient
+                        myWebService = New ServiceReference1.WebService1SoapClient
                         ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
                         myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
                         myWebService.Open()
@@ -150,6 +163,7 @@ Module zenleriaserver
                     End If
 
                 Catch ex As Exception
+                    If myWebService IsNot Nothing Then myWebService.Abort()
                     WasAbletoUseZenleRiaWebService = 0
                     ErrorHandler("WBSPC")
                 End Try
@@ -160,17 +174,22 @@ Module zenleriaserver
         UniteServerClient?.Close()
     End Sub
     ''' <summary>
-    ''' There is no exception handling here, so a failed call propagates to the caller before any
+    ''' A failed call is rethrown to the caller before any
     ''' message box is shown.
     ''' </summary>
     Public Sub ZenleRiaServerObtainWMSSecurity()
         Dim myWebService = New ServiceReference1.WebService1SoapClient
         ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
         myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
-        myWebService.Open()
-        ArchiveSendString = "AUTHENT|" + Mainscreen.UserName_tbox.Text + "|" + SXarchiverPassword
-        myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
-        myWebService.Close()
+        Try
+            myWebService.Open()
+            ArchiveSendString = "AUTHENT|" + Mainscreen.UserName_tbox.Text + "|" + SXarchiverPassword
+            myWebService.ZenleRiaWebServiceCall(ArchiveSendString)
+            myWebService.Close()
+        Catch
+            myWebService.Abort()
+            Throw
+        End Try
 
         ArchiveSendString = "AUTHENT|" + Mainscreen.UserName_tbox.Text + "|" + SXarchiverPassword
         Try
@@ -229,8 +248,9 @@ Module zenleriaserver
 
     End Sub
     Public Sub TestWebService()
+        Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
         Try
-            Dim myWebService = New ServiceReference1.WebService1SoapClient
+            myWebService = New ServiceReference1.WebService1SoapClient
             ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
             myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
             myWebService.Open()
@@ -243,6 +263,7 @@ Module zenleriaserver
             OpenMessageBox("Configure", "", "Successfully connected to the ZenleRia Web Service.", 0, 1)
 
         Catch ex As Exception
+            If myWebService IsNot Nothing Then myWebService.Abort()
             FormResponse = -9999
             OpenMessageBox("Configure", "", "Unable to connect to the ZenleRia Web Service.", 0, 1)
 
@@ -255,8 +276,9 @@ Module zenleriaserver
     ''' under the same WBSERV1 code.
     ''' </summary>
     Public Sub TestWebServiceMainFunction()
+        Dim myWebService As ServiceReference1.WebService1SoapClient = Nothing
         Try
-            Dim myWebService = New ServiceReference1.WebService1SoapClient
+            myWebService = New ServiceReference1.WebService1SoapClient
             ZenleRiaWebServiceURI = New Uri(SZenleRiaServiceAddress)
             myWebService.Endpoint.Address = New System.ServiceModel.EndpointAddress(ZenleRiaWebServiceURI)
             myWebService.Open()
@@ -267,6 +289,7 @@ Module zenleriaserver
             OpenMessageBox("Configure", "", "Successfully connected to the ZenleRia Web Service", 0, 1)
 
         Catch ex As Exception
+            If myWebService IsNot Nothing Then myWebService.Abort()
             FormResponse = -9999
             OpenMessageBox("Configure", "", "Unable to connect to the ZenleRia Web Service", 0, 1)
             ErrorHandler("WBSERV1")
