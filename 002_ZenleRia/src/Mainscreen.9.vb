@@ -1222,8 +1222,8 @@ Partial Public Class Mainscreen
                         PrintLine(3, "<REPEAT COUNT=""1"">")
                         PrintLine(3, "<ref href=""connectingtowebcast.gif"" />")
                         PrintLine(3, "</REPEAT>")
-                        PrintLine(3, "</REPEAT>")
                         PrintLine(3, "</ENTRY>")
+                        PrintLine(3, "</REPEAT>")
 
                         PrintLine(3, "")
                         PrintLine(3, "</ASX>")
