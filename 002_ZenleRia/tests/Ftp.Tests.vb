@@ -77,7 +77,8 @@ Public Class FtpTests
     Public Sub LiveSessionUploadsSlidesThenItsFilesCallsTheServiceAndMailsTheLink()
         Dim m = Main()
         Activate(m)
-        Session.Start(m, live:=True)
+        Dim folder = Session.Start(m, live:=True)
+        Xml.Linq.XDocument.Load(folder & "livestream.wvx")
         Assert.True(Poll(Function() ftpmodule.PreWebcastPrepare Is Nothing AndAlso ftpmodule.PreWebcastPrepare2 Is Nothing))
         Dim path = ZenleRia.wavelevel.FTPRemoteFolderPath
         Dim remote = Root & "probe/" & path & "/"

@@ -5,6 +5,8 @@ Public Class SessionTests
         Dim m = StartupTests.Main()
         Dim folder = Session.Start(m)
         Assert.Matches("<deliverymode>\s*live", File.ReadAllText(folder & "webcast.xml"))
+        Dim settings = Xml.Linq.XDocument.Load(folder & "webcast.xml").Root.Element("settings")
+        Assert.Equal(ZenleRia.wavelevel.SlidesPostfix, settings.Element("thumbnailname").Value.Trim())
         Assert.True(File.Exists(folder & "stream.wvx"))
         Assert.True(File.Exists(folder & "details.html"))
         Assert.True(File.Exists(folder & "silverlight.html"))
@@ -15,6 +17,7 @@ Public Class SessionTests
                    m.SendCaption.PerformClick()
                    m.Browser_URLBox.Text = "http://127.0.0.1/page"
                    m.SendURL_btn.PerformClick()
+                   m.PresenterName_tbox.Text = "Ada & Bo"
                End Sub)
         Session.SendImage(m, Color.Orange)
         Ui.Wait(2.2)
@@ -33,6 +36,7 @@ Public Class SessionTests
         Assert.True(duration > 3)
 
         Assert.Matches("<deliverymode>\s*ondemand", File.ReadAllText(folder & "webcast.xml"))
+        Assert.Equal("Ada & Bo", Xml.Linq.XDocument.Load(folder & "webcast.xml").Root.Element("settings").Element("presenter").Value)
         Dim urls = File.ReadAllText(folder & "urls.xml")
         Assert.Contains(slides(0).Item3, urls)
         Assert.Contains(slides(1).Item3, urls)
