@@ -637,7 +637,6 @@ Module wavelevel
     Public myNode3 As System.Xml.XmlNode
     Public myXmlNodeReader3 As System.Xml.XmlNodeReader
 
-    Public ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection
 
     Public iFileSize As Decimal
     Public MP3Exists As Integer
