@@ -116,7 +116,7 @@ Partial Public Class Mainscreen
             If Char.IsWhiteSpace(e.KeyChar) Then
                 wavelevel.keyVal = e.KeyChar
                 If e.KeyChar = ControlChars.Cr Then
-                    If Not (Me.CaptionBrowserURLBox_tbox.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or Me.CaptionBrowserURLBox_tbox.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
+                    If Not HasWebScheme(Me.CaptionBrowserURLBox_tbox.Text) Then
                         Me.CaptionBrowserURLBox_tbox.Text = "http://" & Me.CaptionBrowserURLBox_tbox.Text
                         wavelevel.WebUri = New System.Uri(Me.CaptionBrowserURLBox_tbox.Text)
                         Me.CaptionWebBrowser.Url = wavelevel.WebUri

@@ -320,7 +320,7 @@ Partial Public Class Mainscreen
 
                 If e.KeyChar = ChrW(13) Then
 
-                    If Not (ChatURL_textbox.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or ChatURL_textbox.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
+                    If Not HasWebScheme(ChatURL_textbox.Text) Then
                         ChatURL_textbox.Text = "http://" & ChatURL_textbox.Text
                         WebUri = New Uri(ChatURL_textbox.Text)
                         ChatBrowser.Url = WebUri

@@ -287,7 +287,7 @@ StartOver:
                 [keyVal] = e.KeyChar
                 ' Check key code for ENTER
                 If e.KeyChar = Chr(13) Then
-                    If Not (Browser_URLBox.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or Browser_URLBox.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
+                    If Not HasWebScheme(Browser_URLBox.Text) Then
                         Browser_URLBox.Text = "http://" & Browser_URLBox.Text
                         WebUri = New Uri(Browser_URLBox.Text)
                         WebBrowser1.Url = WebUri
@@ -300,10 +300,17 @@ StartOver:
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>
+    ''' True when the address starts with http:// or https://, in any case. The URL boxes add
+    ''' http:// in front of any other address.
+    ''' </summary>
+    Private Shared Function HasWebScheme(ByVal address As String) As Boolean
+        Return address.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or address.StartsWith("https://", StringComparison.OrdinalIgnoreCase)
+    End Function
     Private Sub Browser_Go_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' Same URL rule as the Enter key in Browser_URLBox_KeyPress.
-            If Not (Browser_URLBox.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or Browser_URLBox.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
+            If Not HasWebScheme(Browser_URLBox.Text) Then
                 Browser_URLBox.Text = "http://" & Browser_URLBox.Text
                 WebUri = New Uri(Browser_URLBox.Text)
                 WebBrowser1.Url = WebUri
