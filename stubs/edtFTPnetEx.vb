@@ -1,7 +1,7 @@
 ' Stand-in for the edtFTPnetEx FTP library (EnterpriseDT.Net.Ftp); it is not that library.
 ' It does the real transfers through the framework's FtpWebRequest (System.Net). Each connection
-' runs its queued Begin* steps in order, one after another; a failing step raises Error and the
-' queue goes on. Events are raised on the thread that created the connection (its
+' runs its queued Begin* steps in order, one after another; a failing step calls its callback, then
+' raises Error, and the queue goes on. Events are raised on the thread that created the connection (its
 ' SynchronizationContext, or ParentControl), so a UI thread must pump messages to receive them.
 Namespace EnterpriseDT.Net.Ftp
 
@@ -112,13 +112,13 @@ Namespace EnterpriseDT.Net.Ftp
                                                  ar.Result = work()
                                              Catch ex As Exception
                                                  ar.Failure = ex
-                                                 Raise(Sub() RaiseEvent Error(Me, New FTPErrorEventArgs()))
                                              End Try
                                              ar.Done.Set()
                                              Try
                                                  If callback IsNot Nothing Then callback(ar)
                                              Catch
                                              End Try
+                                             If ar.Failure IsNot Nothing Then Raise(Sub() RaiseEvent Error(Me, New FTPErrorEventArgs()))
                                          End Sub, Threading.Tasks.TaskScheduler.Default)
             End SyncLock
             Return ar

@@ -113,17 +113,21 @@ Module ftpmodule
 
         End Try
     End Sub
+    ''' <summary>
+    ''' Each slide upload passes its own FTPErrorCode as the state. A failed upload puts that code
+    ''' back before the connection raises Error, so FTPErrorEventHandler keys on the upload that
+    ''' failed and not on the last code queued (20, the close).
+    ''' </summary>
     Private Sub OnUploadBitmap(ByVal ar As IAsyncResult)
         Try
-            Dim ftpState As EnterpriseDT.Net.Ftp.ExFTPConnection = CType(ar.AsyncState, EnterpriseDT.Net.Ftp.ExFTPConnection)
-            ftpState.EndUploadFile(ar)
+            UploadBitmapStream.EndUploadFile(ar)
             If ar.IsCompleted.ToString = "False" Then
                 Exit Sub
             Else
             End If
 
         Catch ex As Exception
-
+            FTPErrorCode = ar.AsyncState
         End Try
 
     End Sub
@@ -209,8 +213,8 @@ Module ftpmodule
 
                         ErrorHandler("UBF4")
 
-                        Mainscreen.pic.Image = ImageList1.Images(11)
-                        Mainscreen.pic.Image = ImageList1.Images(11)
+                        Mainscreen.pic.Image = Mainscreen.ImageList1.Images(11)
+                        Mainscreen.pic.Image = Mainscreen.ImageList1.Images(11)
                         Mainscreen.StatusCode_tb.Text = FTPErrIdent & FTPErrorCode
                         Mainscreen.StatusCode_tb.Refresh()
 
@@ -226,7 +230,7 @@ Module ftpmodule
 
                         ErrorHandler("UBF14")
 
-                        Mainscreen.pic.Image = ImageList1.Images(11)
+                        Mainscreen.pic.Image = Mainscreen.ImageList1.Images(11)
 
                         Mainscreen.StatusCode_tb.Text = FTPErrIdent & FTPErrorCode
                         Mainscreen.StatusCode_tb.Refresh()
@@ -243,7 +247,7 @@ Module ftpmodule
 
                         ErrorHandler("UBF16")
 
-                        Mainscreen.pic.Image = ImageList1.Images(11)
+                        Mainscreen.pic.Image = Mainscreen.ImageList1.Images(11)
                         Mainscreen.StatusCode_tb.Text = FTPErrIdent & FTPErrorCode
                         Mainscreen.StatusCode_tb.Refresh()
 
@@ -259,8 +263,8 @@ Module ftpmodule
 
                         ErrorHandler("UBF18")
 
-                        Mainscreen.pic.Image = ImageList1.Images(11)
-                        Mainscreen.pic.Image = ImageList1.Images(11)
+                        Mainscreen.pic.Image = Mainscreen.ImageList1.Images(11)
+                        Mainscreen.pic.Image = Mainscreen.ImageList1.Images(11)
                         Mainscreen.StatusCode_tb.Text = FTPErrIdent & FTPErrorCode
                         Mainscreen.StatusCode_tb.Refresh()
 
@@ -705,7 +709,7 @@ Module ftpmodule
                 RunCodeStats("TRY4")
 
                 FTPErrorCode = 4
-                UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\direct" & SlidesPostfix & Slides & ".htm", SlidesPostfix & Slides & ".htm", New AsyncCallback(AddressOf OnUploadBitmap), UploadBitmapStream)
+                UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\direct" & SlidesPostfix & Slides & ".htm", SlidesPostfix & Slides & ".htm", New AsyncCallback(AddressOf OnUploadBitmap), FTPErrorCode)
             Catch ex As Exception
                 ErrorHandler("UFB42")
 
@@ -753,20 +757,20 @@ Module ftpmodule
         ' above throws while queuing.
         Try
             FTPErrorCode = 14
-            UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\" & SlidesPostfix & Slides & ".htm", SlidesPostfix & Slides & ".htm", New AsyncCallback(AddressOf OnUploadBitmap), UploadBitmapStream)
+            UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\" & SlidesPostfix & Slides & ".htm", SlidesPostfix & Slides & ".htm", New AsyncCallback(AddressOf OnUploadBitmap), FTPErrorCode)
         Catch ex As Exception
             ErrorHandler("UFB20")
         End Try
         Try
             FTPErrorCode = 16
-            UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\" & SlidesPostfix & "thumb_" & Slides & ".jpg", SlidesPostfix & "thumb_" & Slides & ".jpg", New AsyncCallback(AddressOf OnUploadBitmap), UploadBitmapStream)
+            UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\" & SlidesPostfix & "thumb_" & Slides & ".jpg", SlidesPostfix & "thumb_" & Slides & ".jpg", New AsyncCallback(AddressOf OnUploadBitmap), FTPErrorCode)
         Catch ex As Exception
             ErrorHandler("UFB22")
         End Try
         Try
 
             FTPErrorCode = 18
-            UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\" & SlidesPostfix & Slides & ".jpg", SlidesPostfix & Slides & ".jpg", New AsyncCallback(AddressOf OnUploadBitmap), UploadBitmapStream)
+            UploadBitmapStream.BeginUploadFile(SubFolderPath & "\slides\" & SlidesPostfix & Slides & ".jpg", SlidesPostfix & Slides & ".jpg", New AsyncCallback(AddressOf OnUploadBitmap), FTPErrorCode)
         Catch ex As Exception
             ErrorHandler("UFB24")
         End Try

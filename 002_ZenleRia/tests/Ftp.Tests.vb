@@ -88,6 +88,11 @@ Public Class FtpTests
             Assert.True(Poll(Function() File.Exists(remote & "slides/" & sent & ".jpg")), sent)
             Assert.True(File.Exists(remote & "slides/" & sent & ".htm") AndAlso File.Exists(Root & "slides/" & sent & ".htm"))
         Next
+        ' A slide image the server refuses (a folder stands under its name) is flagged with its upload's code.
+        Directory.CreateDirectory(remote & "slides/" & ZenleRia.wavelevel.SlidesPostfix & (ZenleRia.wavelevel.Slides + 1) & ".jpg")
+        Session.SendImage(m, Color.Red)
+        Assert.True(Poll(Function() ZenleRia.wavelevel.SlideCaptureError = 1), "not flagged")
+        Assert.Equal("UBF18", Ui.Run(Function() m.StatusCode_tb.Text))
         Session.Stop(m)
 
         For Each name In {"stream.wvx", "webcast.xml", "zenleria.html", "urls.xml", "markers.xml", "html5.js"}
