@@ -345,6 +345,7 @@ Partial Public Class Mainscreen
                 ' error status such as 404, so any failure goes to the Catch below and counts as a
                 ' missed slide.
                 VerifySlideresponse = VerifySliderequest.GetResponse
+                VerifySlideresponse.Close()
                 ' A successful response stops further checks for this slide.
                 VerifySlideTimer.Enabled = False
                 VerifySliderequest = Nothing
