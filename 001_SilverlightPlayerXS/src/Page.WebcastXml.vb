@@ -541,9 +541,8 @@ Partial Public Class Page
                 If LastCurrentPosition = mediaplayer.Position Then
                     ' If the current position is unchanged and the counter passes 3 reconnect to network
                     CheckCurrentPositionCounter = CheckCurrentPositionCounter + 1
-                    ' The counter is reset only here, not when the position moves. The reconnect
-                    ' therefore fires on the fourth unchanged check since the last reset, not
-                    ' necessarily four in a row.
+                    ' The counter goes back to 0 when the position moves, so the reconnect fires
+                    ' on the fourth unchanged check in a row.
                     If CheckCurrentPositionCounter > 3 Then
 
 
@@ -569,6 +568,7 @@ Partial Public Class Page
                 Else
                     ' Remember the last current position and collapse the video loading
                     LastCurrentPosition = mediaplayer.Position
+                    CheckCurrentPositionCounter = 0
                     Loader.Visibility = Windows.Visibility.Collapsed
                     LoaderBorder.Visibility = Windows.Visibility.Collapsed
 
