@@ -211,6 +211,10 @@ Module PowerPointModule
                         End With
                     End With
                 End If
+            Else
+                ' PowerPoint could not be created (PPC1): the Catch below tells the user and shows
+                ' the file chooser again.
+                Throw New Exception("PPC1")
             End If
 
             Try
