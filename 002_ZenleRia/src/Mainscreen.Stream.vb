@@ -1407,9 +1407,10 @@ Partial Public Class Mainscreen
             End Try
 
             Try
-                ' An encoder start failure is logged but does not stop the session; the controls
-                ' are still enabled below.
+                ' An encoder start failure has already closed the session (ExpressionStream runs
+                ' WebcastComplete), so setup stops here.
                 Call expressionencoder.ExpressionStream()
+                If wavelevel.EncoderFailure = 1 Then Exit Sub
             Catch ex As Exception
                 errorhandling.ErrorHandler("ES1A")
             End Try
@@ -1686,7 +1687,7 @@ Partial Public Class Mainscreen
 
 
         Try
-            ' Reached only when setup got through; both failure paths exit before this.
+            ' Reached only when setup got through; every failure path exits before this.
             wavelevel.HasRunEncoder = 1
         Catch ex As Exception
 
